@@ -1,0 +1,56 @@
+Partial Class frmFaxServer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lstLog As System.Windows.Forms.ListBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkSperreEmpfang As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSperreVersand As System.Windows.Forms.CheckBox
+    Friend WithEvents cboPrint As System.Windows.Forms.ComboBox
+    Friend WithEvents txtAbsenderNr As System.Windows.Forms.TextBox
+    Friend WithEvents txtAbsender As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lstMSN As System.Windows.Forms.ListBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents FaxCAPI32 As AxCAPIControl.AxFaxCAPI32
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents txtAmtvorwahl As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents txtScanFolder As System.Windows.Forms.TextBox
+    Friend WithEvents FolderBrowse As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents watcher As System.IO.FileSystemWatcher
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tabISDN As System.Windows.Forms.TabPage
+    Friend WithEvents tabMail As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents txtMailEmpfänger As System.Windows.Forms.TextBox
+    Friend WithEvents lblMailEmpfänger As System.Windows.Forms.Label
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents txtMailNachricht As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtMailBetreff As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cboSMTPSec1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cboPOPSec1 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtMailPOP3Port As System.Windows.Forms.TextBox
+    Friend WithEvents txtMailAbsenderMail As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtMailSMTPPort As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtMailPasswort As System.Windows.Forms.TextBox
+End Class

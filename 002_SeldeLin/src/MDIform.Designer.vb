@@ -1,0 +1,56 @@
+Partial Class MDIform
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents Ribbon As Elegant.Ui.Ribbon
+    Friend WithEvents RtpArchiv As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RibbonGroup1 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RtpScannen As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpVideoSono As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpFax As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpScreenshot As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpFoto As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpDateien As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RtpImagetool As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RibbonGroup2 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup3 As Elegant.Ui.RibbonGroup
+    Friend WithEvents NotifyIcon1 As Elegant.Ui.NotifyIcon
+    Friend WithEvents RibbonGroup4 As Elegant.Ui.RibbonGroup
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DudQualität As System.Windows.Forms.DomainUpDown
+    Friend WithEvents DudSchacht As System.Windows.Forms.DomainUpDown
+    Friend WithEvents DudFarbe As System.Windows.Forms.DomainUpDown
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents RibbonGroup9 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup10 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup12 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup13 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup14 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup15 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup16 As Elegant.Ui.RibbonGroup
+    Friend WithEvents bkWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bkWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents RibbonGroup20 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup25 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup26 As Elegant.Ui.RibbonGroup
+    Friend WithEvents FolderBrowse As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents RibbonGroup6 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup27 As Elegant.Ui.RibbonGroup
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents RtpEmail As Elegant.Ui.RibbonTabPage
+    Friend WithEvents RibbonGroup5 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup11 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup21 As Elegant.Ui.RibbonGroup
+    Friend WithEvents tmrFastAccessBar As System.Windows.Forms.Timer
+    Friend WithEvents RibbonGroup7 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup22 As Elegant.Ui.RibbonGroup
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents RibbonGroup18 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup19 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup23 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup28 As Elegant.Ui.RibbonGroup
+    Friend WithEvents ePrinterWatcher As IO.FileSystemWatcher
+    Friend WithEvents RibbonGroup17 As Elegant.Ui.RibbonGroup
+    Friend WithEvents RibbonGroup29 As Elegant.Ui.RibbonGroup
+End Class

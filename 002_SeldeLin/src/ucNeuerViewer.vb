@@ -1,0 +1,3 @@
+Public Class ucNeuerViewer
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class ucViewerNeu
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents GdViewer1 As GdPicture12.GdViewer
+    Friend WithEvents TsNavigation As System.Windows.Forms.ToolStrip
+    Friend WithEvents TsbNächsteSeite As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsbVorherigeSeite As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TslSeite As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TstbAktuelleSeite As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents BtnKlappe As System.Windows.Forms.Button
+    Friend WithEvents TcUcViewerNeu As System.Windows.Forms.TabControl
+    Friend WithEvents TpVorschau As System.Windows.Forms.TabPage
+    Friend WithEvents ThumbnailEx1 As GdPicture12.ThumbnailEx
+    Friend WithEvents TpWerkzeuge As System.Windows.Forms.TabPage
+    Friend WithEvents BtnFreihandZeichnen As Button
+    Friend WithEvents BtnRechtekigeMarkierung As Button
+    Friend WithEvents BtnRechtekigerRahmen As Button
+    Friend WithEvents BtnTextFeld As Button
+    Friend WithEvents DdButtonStempel As Elegant.Ui.DropDown
+    Friend WithEvents BtnGeradeLinie As Button
+    Friend WithEvents BtnPfeil As Button
+    Friend WithEvents BtnLineal As Button
+    Friend WithEvents GbExport As GroupBox
+    Friend WithEvents BtnZwischenablage As Button
+    Friend WithEvents BtnWord As Button
+    Friend WithEvents GbAnnotation As GroupBox
+    Friend WithEvents GbBearbeiten As GroupBox
+    Friend WithEvents BtnGamma As Button
+    Friend WithEvents BtnUm90GradDrehen As Button
+    Friend WithEvents BtnSpiegeln As Button
+    Friend WithEvents GbArchiv As GroupBox
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents BtnOriginalAnzeigen As Button
+    Friend WithEvents BtnLöschen As Button
+    Friend WithEvents BtnSignatur As Button
+    Friend WithEvents BtnOriginalWiederherstellen As Button
+    Friend WithEvents GbSonstiges As System.Windows.Forms.GroupBox
+    Friend WithEvents Bt_Texterkennung As System.Windows.Forms.Button
+    Friend WithEvents PopupMenu1 As Elegant.Ui.PopupMenu
+    Friend WithEvents BtnErledigt As Elegant.Ui.Button
+    Friend WithEvents BtnWirdBearbeitet As Elegant.Ui.Button
+    Friend WithEvents Button8 As Elegant.Ui.Button
+    Friend WithEvents Separator1 As Elegant.Ui.Separator
+    Friend WithEvents BtnPraxisStempel As Elegant.Ui.Button
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents DdButtonPdf As Elegant.Ui.DropDown
+    Friend WithEvents DdButtonEmail As Elegant.Ui.DropDown
+    Friend WithEvents PopupMenu3 As Elegant.Ui.PopupMenu
+    Friend WithEvents btnPageToEmail As Elegant.Ui.Button
+    Friend WithEvents BtngesammtesDokumentToEmail As Elegant.Ui.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class ucViewerNeu
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents PopupMenu2 As Elegant.Ui.PopupMenu
+    Friend WithEvents BtnPageToPdf As Elegant.Ui.Button
+    Friend WithEvents BtngesammtesDokumentToPdf As Elegant.Ui.Button
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TsBtnVerkleinern As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsbtnVergrößern As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents TsDdBtnMouseWheel As ToolStripDropDownButton
+    Friend WithEvents TSBtnVollbild As ToolStripButton
+    Friend WithEvents TsCbZoomInProzent As ToolStripComboBox
+    Friend WithEvents TsmiKeineFunktion As ToolStripMenuItem
+    Friend WithEvents TsmiZoom As ToolStripMenuItem
+    Friend WithEvents TsmiBlättern As ToolStripMenuItem
+    Friend WithEvents Button1 As Button
+    Friend WithEvents TsDdbtnAnsicht As ToolStripSplitButton
+    Friend WithEvents VorschauGroßToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VorschauMittelToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VorschauKleinToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As ToolStripButton
+    Friend WithEvents ToolStripButton1 As ToolStripButton
+    Friend WithEvents TsbtnErsteSeite As ToolStripButton
+    Friend WithEvents TsBtnLetzteSeite As ToolStripButton
+    Friend WithEvents BtnFormat As Button
+    Friend WithEvents TpDarstellung As TabPage
+    Friend WithEvents SplitContainer2 As SplitContainer
+    Friend WithEvents GbSättigung As GroupBox
+    Friend WithEvents LbWertSättigung As Label
+    Friend WithEvents TbSättigung As TrackBar
+    Friend WithEvents GbGamma As GroupBox
+    Friend WithEvents LbWertGamma As Label
+    Friend WithEvents TbGamma As TrackBar
+    Friend WithEvents GbKontrast As GroupBox
+    Friend WithEvents LbWertKontrast As Label
+    Friend WithEvents TbKontrast As TrackBar
+    Friend WithEvents GbHelligkeit As GroupBox
+    Friend WithEvents LbWertHelligkeit As Label
+    Friend WithEvents TbHelligkeit As TrackBar
+    Friend WithEvents GdViewerVorschau As GdPicture12.GdViewer
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents BtnAnwenden As Button
+    Friend WithEvents BtnZurücksetzen As Button
+    Friend WithEvents BtnAbbrechen As Button
+    Friend WithEvents BtnDrucken As Button
+    Friend WithEvents Button2 As Elegant.Ui.Button
+    Friend WithEvents StempelOption As frmPraxisStempel
+    Friend WithEvents TsmiScrollen As ToolStripMenuItem
+    Friend WithEvents BtnSpeichern As Button
+End Class
