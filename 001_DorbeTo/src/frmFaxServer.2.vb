@@ -51,7 +51,7 @@ Partial Public Class frmFaxServer
             If Not neueMSN = "" Then
                 lstMSN.Items.Add(neueMSN)
 
-                SQLConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<DB_PASSWORD>;"
+                SQLConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
 
                 SQLConn.Open()
                 cmd.Connection = SQLConn
@@ -73,7 +73,7 @@ Partial Public Class frmFaxServer
         If lstMSN.SelectedIndex < 0 Then Exit Sub
         If MsgBox("Möchten Sie die MSN wirklich löschen?", vbQuestion + vbYesNo, "SeldeLin") = vbNo Then Exit Sub
 
-        SQLConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<DB_PASSWORD>;"
+        SQLConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
 
         SQLConn.Open()
         cmd.Connection = SQLConn
@@ -206,7 +206,7 @@ Partial Public Class frmFaxServer
             ' here.
             Call GetTempDir()
 
-            MyConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<DB_PASSWORD>;"
+            MyConn.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
 
             Try
                 MyConn.Open()

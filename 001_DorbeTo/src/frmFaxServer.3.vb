@@ -107,7 +107,7 @@ Partial Public Class frmFaxServer
             Log("Quelldatei verschlüsselt und in den Speicher gelesen")
             If MyConn.State <> ConnectionState.Open Then
                 Log("Verbindung zum SQL-Server ist unterbrochen. Verbinde neu mit dem SQL-Server")
-                MyConn.ConnectionString = "Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=DB_PASSWORD_PLACEHOLDER;"
+                MyConn.ConnectionString = "Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
                 Try
                     MyConn.Open()
                     Log("Verbindung zum SQL-Server wurder wieder hergestellt")
@@ -547,7 +547,7 @@ Partial Public Class frmFaxServer
         Dim myData As MySqlDataReader
         Dim MyConn As New MySqlConnection
         Dim SQLCommand As String
-        MyConn.ConnectionString = "Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=DB_PASSWORD_PLACEHOLDER;"
+        MyConn.ConnectionString = "Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
         MyComm.Connection = MyConn
         MyConn.Open()
         SQLCommand = "SELECT MSN FROM seldelin_z.FaxMSN"

@@ -35,12 +35,12 @@ Partial Public Class frmFaxServer
 
             'Abfrage starten, ob neue Faxe vorliegen, welche versendet werden sollen.
 
-            Dim _MySQL As New MySqlConnection("Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<password>;")
+            Dim _MySQL As New MySqlConnection("Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
             ' A second connection is needed because _MySQL carries the open reader of the send
             ' loop, and MySql.Data runs no other command on a connection while a reader is open on
             ' it. Updates made during the loop therefore go through _MyPageCommand on this
             ' connection.
-            Dim _MySQL_Warteliste As New MySqlConnection("Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<password>;")
+            Dim _MySQL_Warteliste As New MySqlConnection("Data Source=" & Registrierung.aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
             Dim _MyCommand As New MySqlCommand
 
             Dim _MyPageCommand As New MySqlCommand

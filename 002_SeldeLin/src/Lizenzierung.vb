@@ -90,7 +90,7 @@ Module Lizenzierung
 
             'Lizenzdaten vom Lizenzserver abrufen
             Dim connection3 As New MySqlConnection
-            MySQLConnectString = "Data Source=" & Einstellungen.SQL_Server_IP_Adresse & ";User Id=seldelin;Pwd=PASSWORD_PLACEHOLDER;"
+            MySQLConnectString = "Data Source=" & Einstellungen.SQL_Server_IP_Adresse & ";User Id=seldelin;Pwd=<PASSWORD>;"
             connection3.ConnectionString = "Data Source=lizenzserver.example;Port=53306;User Id=ela;Pwd=PASSWORD_PLACEHOLDER;"
             Try
                 connection3.Open()
@@ -147,7 +147,7 @@ Module Lizenzierung
                         datenReader.Close()
                         Try
                             connection3.Close()
-                            MySQLConnectString = "Data Source=" & Einstellungen.SQL_Server_IP_Adresse & ";User Id=seldelin;Pwd=PASSWORD_PLACEHOLDER;"
+                            MySQLConnectString = "Data Source=" & Einstellungen.SQL_Server_IP_Adresse & ";User Id=seldelin;Pwd=<PASSWORD>;"
                             connection3.ConnectionString = MySQLConnectString
 
                         Catch ex As Exception

@@ -411,7 +411,7 @@ next999:
         Catch
         End Try
 
-        MyConnection1.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=YOUR_DB_PASSWORD;"
+        MyConnection1.ConnectionString = "Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;"
 
         Try
             MyConnection1.Open()
@@ -736,9 +736,9 @@ next999:
         Dim MyCommand1 As New MySqlClient.MySqlCommand
         Dim MyCommand2 As New MySqlClient.MySqlCommand
         Dim MyCommand3 As New MySqlClient.MySqlCommand
-        Dim MyConnection1 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=YOUR_DB_PASSWORD;")
-        Dim MyConnection2 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=YOUR_DB_PASSWORD;")
-        Dim MyConnection3 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=YOUR_DB_PASSWORD;")
+        Dim MyConnection1 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
+        Dim MyConnection2 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
+        Dim MyConnection3 As New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
         Dim MyReader1 As MySqlDataReader
         Dim MyReader2 As MySqlDataReader
         Dim MyReader3 As MySqlDataReader = Nothing
@@ -1067,7 +1067,7 @@ nächster2:
         lbInformationsText.Text = "Service Pack (" & ServicePackName & ") wird heruntergeladen.."
         Me.Refresh()
 
-        MyConnection1 = New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=YOUR_DB_PASSWORD;")
+        MyConnection1 = New MySqlClient.MySqlConnection("Data Source=" & aRegRead("Konfiguration", "SQL-Server") & ";User Id=seldelin;Pwd=<PASSWORD>;")
 
         Try
 
