@@ -209,7 +209,7 @@ SeldeLinVorhanden:
         AnzahlVersucheDorbeToZuBeenden = 1
         MyProzessname = "SeldeLin - Fax Server"
         Dim proz As Process
-        For Each proz In Process.GetProcesses
+        For Each proz In Process.GetProcessesByName(MyProzessname)
             If proz.ProcessName = MyProzessname Then
                 RestartFaxServer = True
                 proz.Kill()
@@ -233,7 +233,7 @@ SeldeLinVorhanden:
 
         MyProzessname = "SeldeLin"
         Dim proz1 As Process
-        For Each proz1 In Process.GetProcesses
+        For Each proz1 In Process.GetProcessesByName(MyProzessname)
             If proz1.ProcessName = MyProzessname Then
                 If AnzahlÜberprüfungenObSeldeLinNochLäuft = 10 Then
                     Me.Visible = False
@@ -259,7 +259,7 @@ SeldeLinVorhanden:
         i = 1
 next123:
         MyProzessname = "Archifix - Medical Version.exe"
-        For Each myProzess As Process In Process.GetProcesses
+        For Each myProzess As Process In Process.GetProcessesByName(MyProzessname)
             If myProzess.ProcessName = MyProzessname Then
                 If i = 10 Then
                     Me.Visible = False
@@ -278,7 +278,7 @@ next999:
         i = 1
         MyProzessname = "Archifix - Fax Server.exe"
         Dim myProzess1 As Process
-        For Each myProzess1 In Process.GetProcesses
+        For Each myProzess1 In Process.GetProcessesByName(MyProzessname)
             If myProzess1.ProcessName = MyProzessname Then
                 ProzessFaxServerKIISelbstBeenden = True
                 myProzess1.Kill()
@@ -1235,13 +1235,13 @@ next1:  RootPassword = InputBox("Für das Upgrade der Datenbank wird das Root-Pa
 
             'Make new user:
             MyCommand1.Connection = MyConnection1
-            MyCommand1.CommandText = "CREATE USER 'seldelin'@'localhost' IDENTIFIED BY 'YOUR_DB_PASSWORD';"
+            MyCommand1.CommandText = "CREATE USER 'seldelin'@'localhost' IDENTIFIED BY '<PASSWORD>';"
             MyCommand1.ExecuteNonQuery()
 
-            MyCommand1.CommandText = "GRANT ALL ON *.* to seldelin@'localhost' IDENTIFIED BY 'YOUR_DB_PASSWORD';"
+            MyCommand1.CommandText = "GRANT ALL ON *.* to seldelin@'localhost' IDENTIFIED BY '<PASSWORD>';"
             MyCommand1.ExecuteNonQuery()
 
-            MyCommand1.CommandText = "GRANT ALL ON *.* to seldelin@'%' IDENTIFIED BY 'YOUR_DB_PASSWORD';"
+            MyCommand1.CommandText = "GRANT ALL ON *.* to seldelin@'%' IDENTIFIED BY '<PASSWORD>';"
             MyCommand1.ExecuteNonQuery()
 
             MyCommand1.CommandText = "FLUSH PRIVILEGES;"
