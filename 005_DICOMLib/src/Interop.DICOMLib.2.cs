@@ -14,7 +14,7 @@ namespace DICOMLib
     [global::System.Runtime.InteropServices.ComSourceInterfaces("DICOMLib.__DcmView\0\0")]
     [global::System.Runtime.InteropServices.ClassInterface(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     [global::System.Runtime.InteropServices.ComImport()]
-    public class DcmViewClass : _DcmView, DcmView, __DcmView_Event
+    public partial class DcmViewClass : _DcmView, DcmView, __DcmView_Event
     {
         /// <summary>
         /// Each DispId here must equal the one on the matching _DcmView member. Late-bound callers
@@ -144,7 +144,7 @@ namespace DICOMLib
     [global::System.Runtime.InteropServices.TypeLibType(((short)(4304)))]
     [global::System.Runtime.InteropServices.Guid("F7187354-A653-4F64-8699-FAF272424713")]
     [global::System.Runtime.InteropServices.ComImport()]
-    public interface _DcmView
+    public partial interface _DcmView
     {
         /// <summary>
         /// Every argument is passed by reference with In and Out, so the control may write back

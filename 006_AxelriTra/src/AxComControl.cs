@@ -5,7 +5,7 @@ namespace AxelriTra
     [System.ComponentModel.DesignTimeVisible(true)]
     [System.ComponentModel.DefaultEvent("KlickLinks")]
     [System.Windows.Forms.AxHost.ClsidAttribute("{15ed81e5-da0e-4618-afb0-2d0043518bea}")]
-    public class AxComControl : System.Windows.Forms.AxHost
+    public class AxComControl : AxHost
     {
         /// <summary>
         /// Stays null until AttachInterfaces succeeds; every forwarding method checks it and throws
@@ -13,7 +13,7 @@ namespace AxelriTra
         /// </summary>
         private elriTra._ComControl ocx;
         private AxComControlEventMulticaster eventMulticaster;
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private AxHost.ConnectionPointCookie cookie;
         private System.EventHandler KlickLinksEvent;
         private System.EventHandler KlickRechtsEvent;
 
@@ -167,7 +167,7 @@ namespace AxelriTra
                 this.eventMulticaster = new AxComControlEventMulticaster(this);
                 // Subscribes the multicaster to the control's event interface; if this fails, the
                 // exception is swallowed and KlickLinks and KlickRechts are simply never raised.
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(elriTra.__ComControl));
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(elriTra.__ComControl));
 
             }
             catch (System.Exception)

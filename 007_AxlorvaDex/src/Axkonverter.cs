@@ -7,13 +7,13 @@ namespace AxlorvaDex
     
     [System.Windows.Forms.AxHost.ClsidAttribute("{efb9b151-a502-4a2b-b8e4-ace3bf2d7b10}")]
     [System.ComponentModel.DesignTimeVisible(true)]
-    public class Axkonverter : System.Windows.Forms.AxHost
+    public class Axkonverter : AxHost
     {
         private lorvaDex._konverter ocx;
         
         private AxkonverterEventMulticaster eventMulticaster;
         
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private AxHost.ConnectionPointCookie cookie;
         
         public Axkonverter() : 
                 base("efb9b151-a502-4a2b-b8e4-ace3bf2d7b10")
@@ -119,7 +119,7 @@ namespace AxlorvaDex
                 // The cookie connects the multicaster to the control's event interface so control
                 // events reach this host; if connecting fails the error is swallowed and no events
                 // are forwarded.
-                this.cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(lorvaDex.__konverter));
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(lorvaDex.__konverter));
             }
             catch (System.Exception )
             {

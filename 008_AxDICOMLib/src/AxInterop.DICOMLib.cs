@@ -753,7 +753,7 @@ namespace AxDICOMLib {
 				throw new InvalidActiveXStateException("get_ImageHeight", ActiveXInvokeKind.MethodInvoke);
 			// ImageHeight is cast to float here so the wrapper always returns float whatever type
 			// the interface declares.
-			float _retval = (float)ocx.ImageHeight;
+			float _retval = (float)ocx.get_ImageHeight();
 			return _retval; 
 		}
 
@@ -763,7 +763,7 @@ namespace AxDICOMLib {
 			if( ocx == null )
 				throw new InvalidActiveXStateException("get_ImageWidth", ActiveXInvokeKind.MethodInvoke);
 			// Same cast as get_ImageHeight, for the width.
-			float _retval = (float)ocx.ImageWidth;
+			float _retval = (float)ocx.get_ImageWidth();
 			return _retval; 
 		}
 

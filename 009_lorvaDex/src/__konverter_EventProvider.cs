@@ -48,7 +48,7 @@ namespace lorvaDex
         
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // This is called after cleanup so that the finalizer does not repeat it.
             GC.SuppressFinalize(this);
         }

@@ -55,7 +55,7 @@ namespace elriTra
     [ClassInterface(ClassInterfaceType.None)]
     [TypeLibType(TypeLibTypeFlags.FControl)]
     [ComSourceInterfaces("elriTra.__ComControl\0\0")]
-    public class ComControlClass : elriTra._ComControl, elriTra.ComControl, elriTra.__ComControl_Event
+    public partial class ComControlClass : elriTra._ComControl, elriTra.ComControl, elriTra.__ComControl_Event
     {
         [DispId(1610809348)]
         [MethodImpl(MethodImplOptions.InternalCall)]
@@ -151,7 +151,7 @@ namespace elriTra
     /// Turns the .NET event add and remove calls into IConnectionPoint Advise and Unadvise calls
     /// against the control's connection point container.
     /// </summary>
-    sealed class __ComControl_EventProvider : IDisposable, elriTra.__ComControl_Event
+    sealed partial class __ComControl_EventProvider : IDisposable, elriTra.__ComControl_Event
     {
         System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
         System.Collections.ArrayList m_aEventSinkHelpers;
