@@ -162,7 +162,7 @@ Partial Class frmStartScreen
         '
         Me.PictureBox1.BackColor = System.Drawing.Color.Transparent
         Me.PictureBox1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.PictureBox1.Image = My.Resources.Resources.archifix_logo_seldelin
+        Me.PictureBox1.Image = My.Resources.Resources.dorbenia_logo_seldelin
         Me.PictureBox1.Location = New System.Drawing.Point(13, 13)
         Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox1.Name = "PictureBox1"

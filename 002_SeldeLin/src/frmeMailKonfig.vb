@@ -719,4 +719,8 @@ Public Class frmeMailKonfig
     Private Sub ColorPicker_SelectedColorChanged(sender As Object, e As Elegant.Ui.ColorPropertyChangedEventArgs) Handles ColorPicker.SelectedColorChanged
         txtSignatur.Selection.ForeColor = System.Drawing.Color.FromArgb(ColorPicker.SelectedColor.ToArgb)
     End Sub
+
+    Private Sub MoreColorsButton1_SelectedColorChanged(sender As Object, e As Elegant.Ui.ColorPropertyChangedEventArgs) Handles MoreColorsButton1.SelectedColorChanged
+        ColorPicker.SelectedColor = MoreColorsButton1.SelectedColor
+    End Sub
 End Class

@@ -13,7 +13,7 @@ Partial Public Class wpfEmailAdressbuch
     Implements INotifyPropertyChanged
     Private Sub Bt_Übernehmen_Click(sender As Object, e As RoutedEventArgs) Handles Bt_Übernehmen.Click
         Dim Adressen As New List(Of String)
-        For Each x In Empfaengerliste.Items
+        For Each x As String In Empfaengerliste.Items
             Adressen.Add(x)
         Next
         Me.Result = Adressen
