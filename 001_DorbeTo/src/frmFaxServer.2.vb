@@ -277,7 +277,7 @@ Partial Public Class frmFaxServer
             Try
                 ' CBool throws on an empty or non-boolean value. The current checkbox state is
                 ' then written back as the default.
-                cbFritzfax.Checked = CBool(aRegRead("Konfiguration", "Fax_Fritzfax"))
+                cbFritzfax.Checked = CBool(aRegRead("Konfiguration", "Fax_FritzFax"))
             Catch
                 aRegWrite("Konfiguration", "Fax_FritzFax", cbFritzfax.Checked)
             End Try

@@ -406,12 +406,14 @@ Partial Public Class frmFaxServer
                                 ' such a row also leaves the queue after the retry limit.
                                 If myData.IsDBNull(4) Then
                                     Log("Faxnummer ist leer bei ID: " & FaxID)
+                                    myData.Close()
                                     FaxSent(False)
                                     Exit Sub
                                 End If
 
                                 If myData.GetString(4) = "" Then
                                     Log("Faxnummer ist leer bei ID: " & FaxID)
+                                    myData.Close()
                                     FaxSent(False)
                                     Exit Sub
                                 End If
@@ -423,7 +425,7 @@ Partial Public Class frmFaxServer
                                 If txtAmtvorwahl.Text = "" Then
                                     ZielRufnummer = myData.GetString(4)
                                 Else
-                                    ZielRufnummer = Amtvorwahl & myData.GetString(4)
+                                    ZielRufnummer = txtAmtvorwahl.Text & myData.GetString(4)
                                     If Strings.Left(ZielRufnummer, 3) = "000" Then
                                         ZielRufnummer = myData.GetString(4)
                                     End If

@@ -141,7 +141,7 @@ Partial Public Class frmFaxServer
         Dim cnt As Integer = 0
 
         ' Filename from directory
-        FilePath = Filename.Substring(Filename.LastIndexOf("\") + 1)
+        FilePath = Path.GetFileName(Filename)
         ' The name without extension becomes the sender number. For example,
         ' "C:\Scan\0301234567.pdf" gives "0301234567".
         FilePath = FilePath.Substring(0, FilePath.LastIndexOf("."))
@@ -234,7 +234,7 @@ Partial Public Class frmFaxServer
                 Log("Konvertierung fertig, starte Archivierung...")
 
                 ' Jetzt schreiben wir das Fax in die Datenbank
-                Dim Con As New MySqlConnection("Data Source=" + Registrierung.aRegRead("Konfiguration", "SQL-Server") + ";User Id=dbuser;Pwd=<PASSWORD>;")
+                Dim Con As New MySqlConnection("Data Source=" + Registrierung.aRegRead("Konfiguration", "SQL-Server") + ";User Id=seldelin;Pwd=<PASSWORD>;")
                 Con.Open()
                 Cmd.Connection = Con
                 ' Daten einsetzen
@@ -284,7 +284,7 @@ Partial Public Class frmFaxServer
                 ' Verzeichnis anlegen
                 If Directory.Exists(TempVerzeichnis + "\SeldeLin\Fax\DefekteFaxDokumente\") Then
                     Dim Filename1 As String
-                    Filename1 = Filename.Substring(Filename.LastIndexOf("\") + 1)
+                    Filename1 = Path.GetFileName(Filename)
                     ' The unreadable file keeps its original name. If a file of that name is
                     ' already in the target folder, the move throws and the Catch below logs it.
                     My.Computer.FileSystem.MoveFile(Filename, TempVerzeichnis + "\SeldeLin\Fax\DefekteFaxDokumente\" + Filename1)
@@ -292,7 +292,7 @@ Partial Public Class frmFaxServer
                     ' The folder for defective documents is created on first use.
                     IO.Directory.CreateDirectory(TempVerzeichnis + "\SeldeLin\Fax\DefekteFaxDokumente\")
                     Dim Filename1 As String
-                    Filename1 = Filename.Substring(Filename.LastIndexOf("\") + 1)
+                    Filename1 = Path.GetFileName(Filename)
                     My.Computer.FileSystem.MoveFile(Filename, TempVerzeichnis + "\SeldeLin\Fax\DefekteFaxDokumente\" + Filename1)
                 End If
 

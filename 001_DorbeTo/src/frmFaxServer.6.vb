@@ -78,7 +78,7 @@ Partial Public Class frmFaxServer
     Private Sub txtMailPasswort_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtMailPasswort.TextChanged
         ' Re-encrypted and stored on every keystroke. An emptied field stores Encrypt's Nothing,
         ' and a password of only spaces makes Encrypt throw inside this handler.
-        aRegWrite("Konfiguration", "Fax_MailPasswort", Encrypt(txtMailPasswort.Text, "<MAIL_PASSWORD_ENCRYPTION_KEY>"), Programmabschnitt.FaxServer)
+        aRegWrite("Konfiguration", "Fax_MailPasswort", Encrypt(txtMailPasswort.Text, "<MAIL_PASSWORD_KEY>"), Programmabschnitt.FaxServer)
     End Sub
 
     Private Sub txtMailAbsenderMail_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtMailAbsenderMail.TextChanged

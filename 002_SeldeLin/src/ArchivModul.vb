@@ -425,4 +425,42 @@ Module ArchivModul
 		End Try
 	End Sub
 
+	''' <summary>
+	''' Lädt ein archiviertes Objekt aus der Disk-Tabelle in die Bildnummern der alten Betrachter
+	''' (myImageID bzw. oGDPicturePDF). Original = True liest das Original statt der bearbeiteten
+	''' Kopie; E-Mails werden im übergebenen Lesefenster bzw. im E-Mail-Modul angezeigt.
+	''' </summary>
+	Public Sub ReadFromDatabase(ByVal PatNr As String, ByVal FileNr As Integer, ByVal Original As Boolean, ByVal Flag As String, ByVal Privat As Boolean,
+								Optional ByVal MailWindow As frmeMailRead = Nothing, Optional ByVal Disk As Integer = 1)
+		Dim Objekt As New Dokument
+		Objekt.FileNr = FileNr
+		Objekt.Disk = Disk
+		Objekt.IsPrivatarchiv = Privat
+		Objekt.DokumentenFlag = Flag
+		Objekt.PatientZumDokument.PatientenNummer = If(Privat, "0", PatNr)
+		CurrentFileNr = FileNr
+
+		Dim Inhalt As System.IO.Stream = ArchivModul.LoadDocumentFromDatabase(Objekt, Original, MailWindow)
+		If Inhalt Is Nothing Then Exit Sub
+		Inhalt.Position = 0
+
+		If Flag = "E" Then
+			Dim Nachricht As MimeKit.MimeMessage = MimeKit.MimeMessage.Load(Inhalt)
+			Dim Anzeige As ucMailViewer = If(MailWindow IsNot Nothing, MailWindow.ucMailViewer, frmeMail.ucMailViewer)
+			Anzeige.DisplayData(Nachricht.TextBody, Nachricht.HtmlBody, 1)
+			Exit Sub
+		End If
+
+		Dim Seiten As List(Of Integer)
+		If GdPicture12.GdPictureDocumentUtilities.GetDocumentFormat(Inhalt) = GdPicture12.DocumentFormat.DocumentFormatPDF Then
+			Seiten = PDFtoGdpIdList(Inhalt)
+		Else
+			Seiten = MultiPageTiffToGdpIdList(Inhalt)
+		End If
+		For i As Integer = 0 To Math.Min(Seiten.Count, myImageID.Length) - 1
+			If myImageID(i) <> 0 Then oGdPictureImaging.ReleaseGdPictureImage(myImageID(i))
+			myImageID(i) = Seiten(i)
+		Next
+	End Sub
+
 End Module

@@ -162,4 +162,26 @@ Module FaxModul
             Throw
         End Try
     End Sub
+    ''' <summary>
+    ''' Zeigt das Fax mit dem Index aus seldelin_z.Fax im Fax-Modul an; ein eingegangenes Fax gilt
+    ''' danach als gesehen.
+    ''' </summary>
+    Public Sub ReadFromFaxDatabase(ByVal Index As Integer)
+        Try
+            Dim Fax() As Byte
+            Using Verbindung As MySqlConnection = OeffneSeldeLinDatenbankVerbindung()
+                Verbindung.Open()
+                Dim Befehl As New MySqlCommand("SELECT TIF_File FROM seldelin_z.Fax WHERE `Index`=@Index", Verbindung)
+                Befehl.Parameters.AddWithValue("@Index", Index)
+                Fax = TryCast(Befehl.ExecuteScalar(), Byte())
+                Befehl.CommandText = "UPDATE seldelin_z.Fax SET Gesehen=1 WHERE `Index`=@Index AND ArchivEingang=1"
+                Befehl.ExecuteNonQuery()
+            End Using
+            frmFax.UcViewerNeu1.CloseDocument()
+            If Fax IsNot Nothing Then frmFax.UcViewerNeu1.ZeigeDokumentAn(New MemoryBlockStream(Fax))
+        Catch ex As Exception
+            LogFile(ex, True, "ReadFromFaxDatabase")
+        End Try
+    End Sub
+
 End Module

@@ -79,6 +79,24 @@ Module Lizenzierung
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Gegenstück zu GeheOnline beim Beenden: meldet die Arbeitsstation beim Lizenzserver als
+    ''' offline (onlinestatus 0).
+    ''' </summary>
+    Public Sub GeheOffline()
+        Try
+            Using connection As New MySqlConnection("Data Source=lizenzserver.example;Port=53306;User Id=ela;Pwd=PASSWORD_PLACEHOLDER;")
+                connection.Open()
+                Dim command As New MySqlCommand("Update test.arbeitsstationen set onlinestatus=0 where kdnr=?KdNr and computername=?Computername", connection)
+                command.Parameters.AddWithValue("?KdNr", Trim(LizenzKundennummer.Replace("-", "")))
+                command.Parameters.AddWithValue("?Computername", Dns.GetHostName())
+                command.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            logger.Error(ex, "Setze Offline Status")
+        End Try
+    End Sub
+
     Public Async Sub GetLicenceFromServer()
         Await Task.Run(Sub()
                            GeheOnline()

@@ -426,7 +426,7 @@ Partial Public Class MDIform
         End Try
         ' The update check is skipped while the program is deactivated.
         If Not modSQLReg.deactivated Then
-            BraviNex.CheckForInternetUpdates()
+            SeldeLin.Update.CheckForInternetUpdates()
         End If
         ' This is set last, after the lists, licence, printer and update check have been handled.
         modSQLReg.DoConstantChecksNow = True

@@ -472,6 +472,15 @@ Partial Public Class MDIform
         frmImage.UcViewerNeu1.GdViewer1.Rotate(RotateFlipType.RotateNoneFlipX)
     End Sub
 
+    Private Sub BtnImageToolBereinigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImageToolBereinigen.Click
+        ' Alle Änderungen verwerfen: die zuletzt gewählte Vorlage wird wie beim Klick auf ihr
+        ' Vorschaubild neu in den Viewer geladen.
+        Using Imaging As New GdPicture12.GdPictureImaging
+            frmImage.UcViewerNeu1.Bearbeitet = False
+            frmImage.UcViewerNeu1.ZeigeDokumentAn(Imaging.CreateClonedGdPictureImage(frmImage.ucThumb1.GdpIdImageListe.Item(frmImage.ucThumb1.aktuelleVorlagenID)))
+        End Using
+    End Sub
+
     Private Sub Button39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImageToolZurück.Click
         For i As Integer = 0 To 199
             If myImageID(i) <> 0 Then

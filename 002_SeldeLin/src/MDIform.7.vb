@@ -74,6 +74,28 @@ Partial Public Class MDIform
         End If
     End Sub
 
+    Private Sub BtnArchivAusgabe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnArchivAusgabe.Click
+        ' Drucken, Mailen, Speichern, Faxen und Brennen des angezeigten oder der markierten Dokumente.
+        frmAusgabeNeu.ShowDialog()
+        frmAusgabeNeu.Dispose()
+    End Sub
+
+    Private Sub BtnArchivVergleichen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnArchivVergleichen.Click
+        ' Die ersten beiden markierten Dokumente werden nebeneinander angezeigt. Ohne Markierung
+        ' meldet getSelectedDocuments das schon selbst.
+        Dim Dokumente As List(Of Dokument) = frmArchiv.getSelectedDocuments()
+        If Dokumente.Count = 0 Then Exit Sub
+        frmVergleichenNeu.Dokumente = Dokumente
+        frmVergleichenNeu.ShowDialog()
+        frmVergleichenNeu.Dispose()
+    End Sub
+
+    Private Sub BtnArchivSignatur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnArchivSignatur.Click
+        ' Zeigt die Signatur des im Archiv angezeigten Dokuments, wie das Kontextmenü des Viewers.
+        frmDigitaleSignatur.ShowDialog()
+        frmDigitaleSignatur.Dispose()
+    End Sub
+
     Private Sub tmrEnd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrEnd.Tick
     End Sub
 
@@ -420,7 +442,7 @@ Partial Public Class MDIform
 
 #Region "Benutzerwechsel"
 
-    Private Sub cmdUserChange_Click(sender As Object, e As EventArgs) Handles cmdUserChange.Click
+    Private Sub cmdUserChange_Click(sender As Object, e As EventArgs) Handles cmdUserChange.Click, cmdBenutzerWechsel.Click
         frmLogin.Visible = False
         frmLogin.txtUsername.DroppedDown = True
         frmLogin.ShowDialog()

@@ -81,6 +81,70 @@ Partial Public Class MDIform
             LogFile(ex, True, "")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Markiert in der angezeigten Liste alle E-Mails bis einschließlich zum eingegebenen Datum und
+    ''' löscht sie wie die Schaltfläche Löschen, mit deren Rückfrage.
+    ''' </summary>
+    Private Sub BtnEmailBereinigen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEmailBereinigen.Click
+        Try
+            Dim Bis As String = InputBox("Alle E-Mails der angezeigten Liste bis einschließlich zu diesem Datum löschen:", "E-Mails bereinigen", Format(Date.Today.AddMonths(-6), "dd.MM.yyyy"))
+            If Not IsDate(Bis) Then Exit Sub
+            frmeMail.Grid.ClearSelection()
+            For Each Zeile As DataGridViewRow In frmeMail.Grid.Rows
+                Dim Datum As String = Strings.Left(Convert.ToString(Zeile.Cells("DatumZeit").Value), 10)
+                If IsDate(Datum) AndAlso CDate(Datum) <= CDate(Bis) Then Zeile.Selected = True
+            Next
+            If frmeMail.Grid.SelectedRows.Count > 0 Then DeleteMail()
+        Catch ex As Exception
+            LogFile(ex, True, "")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Schreibt hinter jeden Ordner des E-Mail-Baums die aktuelle Zahl seiner ungelesenen E-Mails,
+    ''' gezählt wie beim Aufbau des Baums (ucEMail.Anzahl_Ungelesene_eMails).
+    ''' </summary>
+    Public Sub aktualisiere_TreeView_bezüglich_ungelesener_Mails(ByVal Baum As TreeView)
+        Try
+            Dim Benutzer As String = LoginBenutzer(0) & " - " & LoginBenutzer(1)
+            For Each Konto As TreeNode In Baum.Nodes
+                Dim Kontoname As String = Konto.Text
+                frmeMail.ucEMail.Email_Zähler_entfernen(Kontoname)
+                Dim KontoBenutzer As String = Benutzer
+                Dim Anzahl As Integer
+                If Konto.Name = "pst_Postfach" Then
+                    frmeMail.ucEMail.Anzahl_Ungelesene_eMails("Persönliches Postfach", Anzahl, Benutzer, "pst_Postfach")
+                ElseIf Konto.Name = "pst_Öffentlich" Then
+                    KontoBenutzer = "Public"
+                    frmeMail.ucEMail.Anzahl_Ungelesene_eMails("Öffentlicher Ordner", Anzahl, "public", "pst_Öffentlich")
+                Else
+                    frmeMail.ucEMail.Anzahl_Ungelesene_eMails(Kontoname, Anzahl, Benutzer)
+                End If
+                Konto.Text = Kontoname & "(" & Anzahl & ")"
+                aktualisiere_Unterordner(Konto, If(Konto.Name = "pst_Öffentlich", "Öffentlicher Ordner", Kontoname), KontoBenutzer)
+            Next
+        Catch ex As Exception
+            logger.Error(ex, "Ungelesene E-Mails zählen")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Ordner "Konto_pst_Eingang" zählt die E-Mails des Kontos mit TreeViewNode pst_Eingang, ein
+    ''' IMAP-Ordner die mit seinem Namen.
+    ''' </summary>
+    Private Sub aktualisiere_Unterordner(ByVal Knoten As TreeNode, ByVal Kontoname As String, ByVal Benutzer As String)
+        For Each Ordner As TreeNode In Knoten.Nodes
+            Dim Ordnername As String = Ordner.Text
+            frmeMail.ucEMail.Email_Zähler_entfernen(Ordnername)
+            Dim Ablage As String = Ordnername
+            If Ordner.Name.Contains("pst_") Then Ablage = Ordner.Name.Substring(Ordner.Name.LastIndexOf("pst_"))
+            Dim Anzahl As Integer
+            frmeMail.ucEMail.Anzahl_Ungelesene_eMails(Kontoname, Anzahl, Benutzer, Ablage)
+            Ordner.Text = Ordnername & "(" & Anzahl & ")"
+            aktualisiere_Unterordner(Ordner, Kontoname, Benutzer)
+        Next
+    End Sub
 #End Region
 
 #Region "Hilfe"
@@ -130,7 +194,7 @@ Partial Public Class MDIform
 #Region "Scannen"
     Private Sub Button16_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnScannenScannen.Click
         frmScannen.PdfScanStream.Flush()
-        DoScan(frmScannen.PdfScanStream, False, False)
+        ScanModul.DoScan(frmScannen.PdfScanStream, False, False)
     End Sub
 
 
@@ -231,7 +295,7 @@ Partial Public Class MDIform
         ' An empty path means the favourite is unset, so only the ribbon is enabled. A path that
         ' no longer exists still expands the nav bars but loads no folder.
         If Einstellungen.Dateien_Favorit1_Verzeichnis <> "" Then
-            If IO.Directory.Exists(Einstellungen.Dateien_Favorit1_Verzeichnis) Then
+            If Directory.Exists(Einstellungen.Dateien_Favorit1_Verzeichnis) Then
                 frmDateien.LoadDirectory(Einstellungen.Dateien_Favorit1_Verzeichnis)
             End If
             frmDateien.navBarArchiv.Expanded = True
@@ -242,7 +306,7 @@ Partial Public Class MDIform
     End Sub
     Private Sub btnDateien_Fav2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDateienFreierButton2.Click
         If Einstellungen.Dateien_Favorit2_Verzeichnis <> "" Then
-            If IO.Directory.Exists(Einstellungen.Dateien_Favorit2_Verzeichnis) Then
+            If Directory.Exists(Einstellungen.Dateien_Favorit2_Verzeichnis) Then
                 frmDateien.LoadDirectory(Einstellungen.Dateien_Favorit2_Verzeichnis)
             End If
             frmDateien.navBarArchiv.Expanded = True
@@ -253,7 +317,7 @@ Partial Public Class MDIform
     End Sub
     Private Sub btnDateien_Fav3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDateienFreierButton3.Click
         If Einstellungen.Dateien_Favorit3_Verzeichnis <> "" Then
-            If IO.Directory.Exists(Einstellungen.Dateien_Favorit3_Verzeichnis) Then
+            If Directory.Exists(Einstellungen.Dateien_Favorit3_Verzeichnis) Then
                 frmDateien.LoadDirectory(Einstellungen.Dateien_Favorit3_Verzeichnis)
             End If
             frmDateien.navBarArchiv.Expanded = True
@@ -308,7 +372,7 @@ Partial Public Class MDIform
                     If frmeMail.ucEMail.bkImapDownload.IsBusy = False And frmeMail.ucEMail.bkPOP3Download.IsBusy = False Then
                         ' Any value other than "POP3/SMTP" is fetched as IMAP, and only from
                         ' INBOX.
-                        If eMail_Postfächer(z, 2) = "POP3/SMTP" Then
+                        If eMail_Postfächer(z, 0) = "POP3/SMTP" Then
                             eMail_POP3Download()
                         Else
                             eMail_IMAPDownload("INBOX")

@@ -71,6 +71,16 @@ Partial Public Class MDIform
         End If
     End Sub
 
+    ''' <summary>
+    ''' The same for the groups whose buttons the modules disable: the tooltip of the disabled
+    ''' button under the mouse is shown.
+    ''' </summary>
+    Private Sub RibbonGroup_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RibbonGroup1.MouseMove, RibbonGroup4.MouseMove, RibbonGroup6.MouseMove, RibbonGroup9.MouseMove, RibbonGroup11.MouseMove, RibbonGroup12.MouseMove, RibbonGroup21.MouseMove, RibbonGroup29.MouseMove, RibbonGroup31.MouseMove, RibbonGroup37.MouseMove
+        For Each Schaltfläche As MDIFormButton In CType(sender, Control).Controls.OfType(Of MDIFormButton)()
+            ToolTipOnDisabledMDIFormButtonInRibbonGroup(Schaltfläche)
+        Next
+    End Sub
+
     Private Sub BtnScannerManager_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnScannerManager.Click
         ' The spool folder sits beside the executable, and the second argument is "ePrinter_"
         ' followed by the Windows user name.

@@ -30,6 +30,9 @@ Partial Class frmPhoto
         Me.navBarExplorer = New Elegant.Ui.NavigationBarGroup()
         Me.ucDateiExplorer = New ucDateiExplorer()
         Me.thumb = New GdPicture12.ThumbnailEx()
+        Me.pnlDPI = New System.Windows.Forms.Panel()
+        Me.lblDPI = New System.Windows.Forms.Label()
+        Me.txtDPI = New System.Windows.Forms.TextBox()
         CType(Me.NavigationBar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -129,6 +132,31 @@ Partial Class frmPhoto
         Me.thumb.ThumbnailSpacing = New System.Drawing.Size(0, 0)
         Me.thumb.VerticalTextAlignment = GdPicture12.TextAlignment.TextAlignmentCenter
         '
+        'pnlDPI
+        '
+        Me.pnlDPI.Controls.Add(Me.lblDPI)
+        Me.pnlDPI.Controls.Add(Me.txtDPI)
+        Me.pnlDPI.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlDPI.Name = "pnlDPI"
+        Me.pnlDPI.Size = New System.Drawing.Size(659, 34)
+        Me.pnlDPI.TabIndex = 1
+        '
+        'lblDPI
+        '
+        Me.lblDPI.AutoSize = True
+        Me.lblDPI.ForeColor = System.Drawing.Color.WhiteSmoke
+        Me.lblDPI.Location = New System.Drawing.Point(8, 9)
+        Me.lblDPI.Name = "lblDPI"
+        Me.lblDPI.Text = "Auflösung beim Archivieren (DPI)"
+        '
+        'txtDPI
+        '
+        Me.txtDPI.Location = New System.Drawing.Point(280, 6)
+        Me.txtDPI.Name = "txtDPI"
+        Me.txtDPI.Size = New System.Drawing.Size(60, 23)
+        Me.txtDPI.TabIndex = 0
+        Me.txtDPI.Text = "200"
+        '
         'frmPhoto
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
@@ -137,6 +165,7 @@ Partial Class frmPhoto
         Me.ClientSize = New System.Drawing.Size(1032, 625)
         Me.ControlBox = False
         Me.Controls.Add(Me.thumb)
+        Me.Controls.Add(Me.pnlDPI)
         Me.Controls.Add(Me.NavigationBar)
         Me.DoubleBuffered = True
         Me.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -156,5 +185,8 @@ Partial Class frmPhoto
     Friend WithEvents ucDokumentation As ucDokumentation
     Friend WithEvents navBarExplorer As Elegant.Ui.NavigationBarGroup
     Friend WithEvents thumb As GdPicture12.ThumbnailEx
+    Friend WithEvents pnlDPI As System.Windows.Forms.Panel
+    Friend WithEvents lblDPI As System.Windows.Forms.Label
+    Friend WithEvents txtDPI As System.Windows.Forms.TextBox
     Friend WithEvents ucDateiExplorer As ucDateiExplorer
 End Class

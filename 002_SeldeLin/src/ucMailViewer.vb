@@ -213,7 +213,7 @@ Public Class ucMailViewer
                     End Try
                 End If
                 Try
-                    MyStream = New System.IO.FileStream(Tempverzeichnis & MyFilename, System.IO.FileMode.Create, IO.FileAccess.Write)
+                    MyStream = New System.IO.FileStream(Tempverzeichnis & MyFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
                 Catch
                     MyFilename = "attachment" & Strings.Right(MyFilename, 4)
                     If System.IO.File.Exists(Tempverzeichnis & MyFilename) = True Then
@@ -222,7 +222,7 @@ Public Class ucMailViewer
                         Catch ex As Exception
                         End Try
                     End If
-                    MyStream = New System.IO.FileStream(Tempverzeichnis & MyFilename, System.IO.FileMode.Create, IO.FileAccess.Write)
+                    MyStream = New System.IO.FileStream(Tempverzeichnis & MyFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
                 End Try
 
                 MyAttachment.WriteTo(MyStream)

@@ -273,7 +273,7 @@ Partial Public Class ucViewer
 
                             Else
                                 sqlComm.Connection = sqlite_conn
-                                sqlComm.CommandText = "UPDATE seldelin_" & dbMandant & ".Data" & Right(CurrentPatNr, 1) & " SET BinFile=?BinFile, File_Size=?File_Size" &
+                                sqlComm.CommandText = "UPDATE seldelin_" & dbMandant & ".Data" & Strings.Right(CurrentPatNr, 1) & " SET BinFile=?BinFile, File_Size=?File_Size" &
                                     " WHERE FileNr=?FileNr"
                                 sqlComm.Parameters.AddWithValue("?BinFile", Stream.ToArray())
                                 sqlComm.Parameters.AddWithValue("?File_Size", UBound(Stream.ToArray()) + 1)
@@ -291,7 +291,7 @@ Partial Public Class ucViewer
                             If CurrentArchiv = "Privat" Then
                                 SourceTable = 10
                             Else
-                                SourceTable = CInt(Right(CurrentPatNr, 1))
+                                SourceTable = CInt(Strings.Right(CurrentPatNr, 1))
                             End If
                             sqlComm.Connection = sqlite_conn
                             sqlComm.CommandText = "UPDATE seldelin_" & dbMandant & ".Disk" &

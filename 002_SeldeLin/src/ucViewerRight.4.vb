@@ -376,7 +376,7 @@ Partial Public Class ucViewerRight
         On Error Resume Next ' Bei Dokumententypen, die keine Pages haben muss das geuürft werden. 15.02.16
 
         Dim Rotate As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim parent As ContextMenuStrip = CType(mnuToolViewer.Owner, ContextMenuStrip)
+        Dim parent As ContextMenuStrip = CType(Rotate.Owner, ContextMenuStrip)
 
         ' The viewer is identified only by the Name of the control the context menu was opened on,
         ' so the names Viewer1 to Viewer9 must stay as they are. With any other name no branch
@@ -475,7 +475,7 @@ Partial Public Class ucViewerRight
         On Error Resume Next ' Bei Dokumententypen, die keine Pages haben muss das geuürft werden. 15.02.16
 
         Dim Rotate As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim parent As ContextMenuStrip = CType(mnuToolViewer.Owner, ContextMenuStrip)
+        Dim parent As ContextMenuStrip = CType(Rotate.Owner, ContextMenuStrip)
 
         If parent.SourceControl.Name = "Viewer1" Then
             Dim i As Integer = (ViewerEins - 1)
@@ -564,7 +564,7 @@ Partial Public Class ucViewerRight
         On Error Resume Next ' Bei Dokumententypen, die keine Pages haben muss das geuürft werden. 15.02.16
 
         Dim Rotate As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim parent As ContextMenuStrip = CType(mnuToolViewer.Owner, ContextMenuStrip)
+        Dim parent As ContextMenuStrip = CType(Rotate.Owner, ContextMenuStrip)
 
         If parent.SourceControl.Name = "Viewer1" Then
             Dim i As Integer = (ViewerEins - 1)

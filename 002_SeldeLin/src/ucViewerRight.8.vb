@@ -250,7 +250,7 @@ Partial Class ucViewerRight
                                     .Connection = con
                                     ' The table suffix is the last character of CurrentPatNr. For
                                     ' example, patient number 10457 writes to table Data7.
-                                    sql = "UPDATE seldelin_" & dbMandant & ".Data" & Right(CurrentPatNr, 1) & " SET"
+                                    sql = "UPDATE seldelin_" & dbMandant & ".Data" & Strings.Right(CurrentPatNr, 1) & " SET"
                                     sql &= " BinFile=?BinFile, File_Size=?File_Size"
                                     sql &= " WHERE FileNr=?FileNr"
                                     .CommandText = sql
@@ -271,7 +271,7 @@ Partial Class ucViewerRight
                                 ' of CurrentPatNr, 0 to 9, so the two can never clash.
                                 CopySource = 10
                             Else
-                                CopySource = Right(CurrentPatNr, 1)
+                                CopySource = Strings.Right(CurrentPatNr, 1)
                             End If
 
                             With dbCommand

@@ -1,0 +1,33 @@
+''' <summary>
+''' Kopieren aus der Zugriffsleiste: ein Rahmen, der über einen Bereich des Bildschirms gelegt
+''' wird (verschieben und in der Größe ändern); "Kopieren" legt das Bild dieses Bereichs in die
+''' Zwischenablage, von wo es z. B. im Scan-Modul eingefügt werden kann.
+''' </summary>
+Public Class frmCopy
+
+    Private Sub btnKopieren_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKopieren.Click
+        ' Der Bereich ist die Fläche innerhalb des Rahmens, ohne die Leiste mit den Schaltflächen.
+        Dim Bereich As Rectangle = RectangleToScreen(New Rectangle(0, 0, ClientSize.Width, ClientSize.Height - pnlLeiste.Height))
+        Me.Visible = False
+        Application.DoEvents()
+        Threading.Thread.Sleep(200)
+        ' Das Bild bleibt der Zwischenablage überlassen; es liegt dort auch als "PNG", das
+        ' Programme ohne Bitmap-Format (etwa unter Mono) lesen.
+        Dim Bild As New Bitmap(Bereich.Width, Bereich.Height)
+        Using g As Graphics = Graphics.FromImage(Bild)
+            g.CopyFromScreen(Bereich.Location, Point.Empty, Bereich.Size)
+        End Using
+        Dim Png As New IO.MemoryStream()
+        Bild.Save(Png, Imaging.ImageFormat.Png)
+        Dim Daten As New DataObject()
+        Daten.SetImage(Bild)
+        Daten.SetData("PNG", False, Png)
+        Clipboard.SetDataObject(Daten, True)
+        Me.Close()
+    End Sub
+
+    Private Sub btnAbbrechen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAbbrechen.Click
+        Me.Close()
+    End Sub
+
+End Class
