@@ -85,7 +85,6 @@ Public Class UpdateTests
         Skript(Path.Combine(Programm, "bin", "update", "SeldeLin - Fax Server.exe"), "faxserver.gestartet")
 
         ' The service pack in the database, a table of the old database missing, old registry names.
-        Sql("SET GLOBAL max_allowed_packet=134217728")
         Dim Pack = Paket()
         Sql("UPDATE seldelin_z.DBFiles SET File4=@p0, File4Size=@p1 WHERE `Index`=1", Pack, Pack.Length)
         Sql("DROP TABLE IF EXISTS seldelin_z.datenimport")
