@@ -85,8 +85,7 @@ Module Datenbank
 
             'Datatabelle initialisieren und Daten hineinfüllen
             Tabelle.Clear()
-            ' This Fill overload copies all rows from the ADODB recordset.
-            Adapter2.Fill(Tabelle, SQLAbfage)
+            RecordsetEinlesen(Tabelle, SQLAbfage)
 
             SQLAbfage.Close()
             Verbindung.Close()
@@ -97,6 +96,43 @@ Module Datenbank
             logger.Error(ex, "DatenbankModul.ElDatenbankabfrage")
             Throw
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Appends all rows of the open ADO recordset to the table and adds the columns it lacks, as
+    ''' OleDbDataAdapter.Fill(DataTable, Recordset) does (Mono has no OleDb). The recordset stays
+    ''' open.
+    ''' </summary>
+    Public Sub RecordsetEinlesen(ByVal Tabelle As DataTable, ByVal Abfrage As ADODB.Recordset)
+        For i As Integer = 0 To Abfrage.Fields.Count - 1
+            If Not Tabelle.Columns.Contains(Abfrage.Fields(i).Name) Then Tabelle.Columns.Add(Abfrage.Fields(i).Name, Spaltentyp(Abfrage.Fields(i).Type))
+        Next
+        Do Until Abfrage.EOF
+            Dim Zeile As DataRow = Tabelle.NewRow()
+            For i As Integer = 0 To Abfrage.Fields.Count - 1
+                Zeile(Abfrage.Fields(i).Name) = Abfrage.Fields(i).Value
+            Next
+            Tabelle.Rows.Add(Zeile)
+            Abfrage.MoveNext()
+        Loop
+    End Sub
+
+    ''' <summary>The column type Fill gives a recordset field of this ADO type.</summary>
+    Private Function Spaltentyp(ByVal Typ As ADODB.DataTypeEnum) As Type
+        Select Case Typ
+            Case ADODB.DataTypeEnum.adBoolean : Return GetType(Boolean)
+            Case ADODB.DataTypeEnum.adUnsignedTinyInt : Return GetType(Byte)
+            Case ADODB.DataTypeEnum.adSmallInt : Return GetType(Short)
+            Case ADODB.DataTypeEnum.adInteger : Return GetType(Integer)
+            Case ADODB.DataTypeEnum.adBigInt : Return GetType(Long)
+            Case ADODB.DataTypeEnum.adSingle : Return GetType(Single)
+            Case ADODB.DataTypeEnum.adDouble : Return GetType(Double)
+            Case ADODB.DataTypeEnum.adCurrency, ADODB.DataTypeEnum.adDecimal, ADODB.DataTypeEnum.adNumeric : Return GetType(Decimal)
+            Case ADODB.DataTypeEnum.adDate, ADODB.DataTypeEnum.adDBDate, ADODB.DataTypeEnum.adDBTimeStamp : Return GetType(Date)
+            Case ADODB.DataTypeEnum.adChar, ADODB.DataTypeEnum.adVarChar, ADODB.DataTypeEnum.adLongVarChar,
+                 ADODB.DataTypeEnum.adWChar, ADODB.DataTypeEnum.adVarWChar, ADODB.DataTypeEnum.adLongVarWChar : Return GetType(String)
+            Case Else : Return GetType(Object)
+        End Select
     End Function
 
 

@@ -56,7 +56,7 @@ Public Class frmArchilinoImport
             rs.Open("SELECT PatNr, Vorname, Name, PLZ, Ort, Geburtsdatum FROM Patienten", dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
             'Fill the DataSet.
 
-            oleDB.Fill(dt, rs)
+            RecordsetEinlesen(dt, rs)
             rs.Close()
         Catch
             MsgBox("Entweder ist das Archilino-Verzeichnis nicht richtig oder es kann keine Verbindung mit der Datenbank hergestellt werden. Bitte prüfen Sie das Verzeichnis oder melden Sie sich beim Support")
@@ -194,26 +194,26 @@ Public Class frmArchilinoImport
         ' Ermittle die Nr. des anzuzeigenden Patienten
         ArchilinoPatNr = CInt(GridArchilino.Item(0, e.RowIndex).Value)
 
-        ' Fill appends, so the rows from all five tables end up in dt_archiv with the same three
-        ' columns. The type letter in DateiNr tells them apart.
+        ' RecordsetEinlesen appends, so the rows from all five tables end up in dt_archiv with the
+        ' same three columns. The type letter in DateiNr tells them apart.
         rs.Open("SELECT DateiNr, Datum, Stichwort FROM Dokumente WHERE PatNr=" & ArchilinoPatNr, dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        oleDB.Fill(dt_archiv, rs)
+        RecordsetEinlesen(dt_archiv, rs)
         rs.Close()
 
         rs.Open("SELECT DateiNr, Datum, Stichwort FROM Bilder WHERE PatNr=" & ArchilinoPatNr, dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        oleDB.Fill(dt_archiv, rs)
+        RecordsetEinlesen(dt_archiv, rs)
         rs.Close()
 
         rs.Open("SELECT DateiNr, Datum, Stichwort FROM Photo WHERE PatNr=" & ArchilinoPatNr, dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        oleDB.Fill(dt_archiv, rs)
+        RecordsetEinlesen(dt_archiv, rs)
         rs.Close()
 
         rs.Open("SELECT DateiNr, Datum, Stichwort FROM ScreenShot WHERE PatNr=" & ArchilinoPatNr, dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        oleDB.Fill(dt_archiv, rs)
+        RecordsetEinlesen(dt_archiv, rs)
         rs.Close()
 
         rs.Open("SELECT DateiNr, Datum, Stichwort FROM Paint WHERE PatNr=" & ArchilinoPatNr, dbsql, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        oleDB.Fill(dt_archiv, rs)
+        RecordsetEinlesen(dt_archiv, rs)
         rs.Close()
 
         Archiv.DataSource = dt_archiv

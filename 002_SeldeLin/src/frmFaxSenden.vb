@@ -426,8 +426,7 @@ Public Class frmFaxSenden
 
                 dt.Clear()
 
-                ' OleDbDataAdapter.Fill accepts an ADO Recordset as its source.
-                da.Fill(dt, rs)
+                RecordsetEinlesen(dt, rs)
 
                 rs.Close()
                 Con.Close()

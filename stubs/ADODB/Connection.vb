@@ -66,16 +66,31 @@ Namespace ADODB
             position = 0
         End Sub
 
-        ''' <summary>A field of the current row, by number or by name.</summary>
-        Public ReadOnly Property Fields(ByVal Index As Object) As Field
+        ''' <summary>The fields of the record set, each reading the current row.</summary>
+        Public ReadOnly Property Fields As Fields
             Get
                 If zeilen Is Nothing Then Throw New COMException("Der Vorgang ist für ein geschlossenes Objekt nicht zulässig.")
-                Dim spalte As DataColumn = If(TypeOf Index Is String, zeilen.Columns(CStr(Index)), zeilen.Columns(CInt(Index)))
-                If spalte Is Nothing Then Throw New COMException("Das Objekt " & CStr(Index) & " wurde in der Auflistung nicht gefunden.")
-                If position >= zeilen.Rows.Count Then Throw New COMException("BOF oder EOF ist gleich True, oder der aktuelle Datensatz wurde gelöscht.")
-                Return New Field(zeilen.Rows(position)(spalte))
+                Return New Fields(Me, zeilen)
             End Get
         End Property
+
+        ''' <summary>Whether the record set stands behind its last row.</summary>
+        Public ReadOnly Property EOF As Boolean
+            Get
+                If zeilen Is Nothing Then Throw New COMException("Der Vorgang ist für ein geschlossenes Objekt nicht zulässig.")
+                Return position >= zeilen.Rows.Count
+            End Get
+        End Property
+
+        Public Sub MoveNext()
+            If EOF Then Throw New COMException("BOF oder EOF ist gleich True, oder der aktuelle Datensatz wurde gelöscht.")
+            position += 1
+        End Sub
+
+        Friend Function Wert(ByVal spalte As DataColumn) As Object
+            If EOF Then Throw New COMException("BOF oder EOF ist gleich True, oder der aktuelle Datensatz wurde gelöscht.")
+            Return zeilen.Rows(position)(spalte)
+        End Function
 
         Public Sub Close()
             If zeilen Is Nothing Then Throw New COMException("Der Vorgang ist für ein geschlossenes Objekt nicht zulässig.")
@@ -84,13 +99,79 @@ Namespace ADODB
 
     End Class
 
+    Public Class Fields
+
+        Private ReadOnly satz As Recordset
+        Private ReadOnly zeilen As DataTable
+
+        Friend Sub New(ByVal satz As Recordset, ByVal zeilen As DataTable)
+            Me.satz = satz
+            Me.zeilen = zeilen
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return zeilen.Columns.Count
+            End Get
+        End Property
+
+        ''' <summary>A field by number or by name.</summary>
+        Default Public ReadOnly Property Item(ByVal Index As Object) As Field
+            Get
+                Dim spalte As DataColumn = Nothing
+                If TypeOf Index Is String Then
+                    spalte = zeilen.Columns(CStr(Index))
+                ElseIf CInt(Index) >= 0 AndAlso CInt(Index) < zeilen.Columns.Count Then
+                    spalte = zeilen.Columns(CInt(Index))
+                End If
+                If spalte Is Nothing Then Throw New COMException("Das Objekt " & CStr(Index) & " wurde in der Auflistung nicht gefunden.")
+                Return New Field(satz, spalte)
+            End Get
+        End Property
+
+    End Class
+
     Public Class Field
 
-        Public ReadOnly Property Value As Object
+        Private ReadOnly satz As Recordset
+        Private ReadOnly spalte As DataColumn
 
-        Friend Sub New(ByVal wert As Object)
-            Value = wert
+        Friend Sub New(ByVal satz As Recordset, ByVal spalte As DataColumn)
+            Me.satz = satz
+            Me.spalte = spalte
         End Sub
+
+        Public ReadOnly Property Name As String
+            Get
+                Return spalte.ColumnName
+            End Get
+        End Property
+
+        ''' <summary>The ADO type of the column's values.</summary>
+        Public ReadOnly Property Type As DataTypeEnum
+            Get
+                Select Case System.Type.GetTypeCode(spalte.DataType)
+                    Case TypeCode.Boolean : Return DataTypeEnum.adBoolean
+                    Case TypeCode.Byte : Return DataTypeEnum.adUnsignedTinyInt
+                    Case TypeCode.Int16 : Return DataTypeEnum.adSmallInt
+                    Case TypeCode.Int32 : Return DataTypeEnum.adInteger
+                    Case TypeCode.Int64 : Return DataTypeEnum.adBigInt
+                    Case TypeCode.Single : Return DataTypeEnum.adSingle
+                    Case TypeCode.Double : Return DataTypeEnum.adDouble
+                    Case TypeCode.Decimal : Return DataTypeEnum.adNumeric
+                    Case TypeCode.DateTime : Return DataTypeEnum.adDBTimeStamp
+                    Case TypeCode.String : Return DataTypeEnum.adVarWChar
+                    Case Else : Return DataTypeEnum.adVariant
+                End Select
+            End Get
+        End Property
+
+        ''' <summary>The value in the record set's current row.</summary>
+        Public ReadOnly Property Value As Object
+            Get
+                Return satz.Wert(spalte)
+            End Get
+        End Property
 
     End Class
 

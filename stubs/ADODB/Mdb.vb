@@ -28,11 +28,16 @@ Namespace ADODB
             Dim zeilen As List(Of List(Of (Text As String, Zitiert As Boolean))) = Csv(ausgabe)
             Dim ergebnis As New DataTable(tabelle)
             If zeilen.Count = 0 Then Return ergebnis
-            For Each kopf In zeilen(0)
-                ergebnis.Columns.Add(kopf.Text, GetType(Object))
+            ' A column takes the one type of its values (whole and decimal numbers: Double); an
+            ' empty column or one of mixed values stays Object.
+            Dim werte As List(Of Object()) = zeilen.Skip(1).Select(Function(z) z.Select(Function(f) Wert(f.Text, f.Zitiert)).ToArray()).ToList()
+            For i As Integer = 0 To zeilen(0).Count - 1
+                Dim typen As List(Of Type) = werte.Where(Function(w) i < w.Length AndAlso Not IsDBNull(w(i))).Select(Function(w) w(i).GetType()).Distinct().ToList()
+                If typen.Count = 2 AndAlso typen.Contains(GetType(Long)) AndAlso typen.Contains(GetType(Double)) Then typen.Remove(GetType(Long))
+                ergebnis.Columns.Add(zeilen(0)(i).Text, If(typen.Count = 1, typen(0), GetType(Object)))
             Next
-            For Each zeile In zeilen.Skip(1)
-                ergebnis.Rows.Add(zeile.Select(Function(f) Wert(f.Text, f.Zitiert)).ToArray())
+            For Each w As Object() In werte
+                ergebnis.Rows.Add(w)
             Next
             Return ergebnis
         End Function
