@@ -46,7 +46,7 @@ Partial Class frmCopy
         Me.btnKopieren.Id = "8f0b2d4e-6a5c-4195-9b3d-8e0a2c4e6f7c"
         Me.btnKopieren.Location = New System.Drawing.Point(196, 8)
         Me.btnKopieren.Name = "btnKopieren"
-        Me.btnKopieren.Size = New System.Drawing.Size(93, 23)
+        Me.btnKopieren.Size = New System.Drawing.Size(93, 27)
         Me.btnKopieren.TabIndex = 0
         Me.btnKopieren.Text = "Kopieren"
         '
@@ -58,7 +58,7 @@ Partial Class frmCopy
         Me.btnAbbrechen.Id = "c2e4a6b8-0d7f-42a6-8c4e-9f1b3d5f7a8d"
         Me.btnAbbrechen.Location = New System.Drawing.Point(295, 8)
         Me.btnAbbrechen.Name = "btnAbbrechen"
-        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 23)
+        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 27)
         Me.btnAbbrechen.TabIndex = 1
         Me.btnAbbrechen.Text = "Abbrechen"
         '

@@ -8,9 +8,12 @@ Public Class frmCopy
     Private Sub btnKopieren_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKopieren.Click
         ' Der Bereich ist die Fläche innerhalb des Rahmens, ohne die Leiste mit den Schaltflächen.
         Dim Bereich As Rectangle = RectangleToScreen(New Rectangle(0, 0, ClientSize.Width, ClientSize.Height - pnlLeiste.Height))
+        ' Die Fenster darunter zeichnen sich neu, bevor der Bereich gelesen wird.
         Me.Visible = False
-        Application.DoEvents()
-        Threading.Thread.Sleep(200)
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(30)
+        Next
         ' Das Bild bleibt der Zwischenablage überlassen; es liegt dort auch als "PNG", das
         ' Programme ohne Bitmap-Format (etwa unter Mono) lesen.
         Dim Bild As New Bitmap(Bereich.Width, Bereich.Height)

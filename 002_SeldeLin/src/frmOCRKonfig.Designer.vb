@@ -212,7 +212,7 @@ Partial Class frmOCRKonfig
         Me.btnNeu.Id = "5b1e7c9a-2d3f-4a68-8e01-7f4c2b9d3e10"
         Me.btnNeu.Location = New System.Drawing.Point(16, 500)
         Me.btnNeu.Name = "btnNeu"
-        Me.btnNeu.Size = New System.Drawing.Size(107, 23)
+        Me.btnNeu.Size = New System.Drawing.Size(107, 27)
         Me.btnNeu.TabIndex = 9
         Me.btnNeu.Text = "Neu"
         '
@@ -221,7 +221,7 @@ Partial Class frmOCRKonfig
         Me.btnLöschen.Id = "c4a2e8f1-6b3d-4d70-9f12-3e5a7c1b8d21"
         Me.btnLöschen.Location = New System.Drawing.Point(129, 500)
         Me.btnLöschen.Name = "btnLöschen"
-        Me.btnLöschen.Size = New System.Drawing.Size(107, 23)
+        Me.btnLöschen.Size = New System.Drawing.Size(107, 27)
         Me.btnLöschen.TabIndex = 10
         Me.btnLöschen.Text = "Löschen"
         '
@@ -230,7 +230,7 @@ Partial Class frmOCRKonfig
         Me.btnSpeichern.Id = "9e3b5d7f-1a2c-4e84-b023-6d8f0a2c4e32"
         Me.btnSpeichern.Location = New System.Drawing.Point(558, 500)
         Me.btnSpeichern.Name = "btnSpeichern"
-        Me.btnSpeichern.Size = New System.Drawing.Size(93, 23)
+        Me.btnSpeichern.Size = New System.Drawing.Size(93, 27)
         Me.btnSpeichern.TabIndex = 11
         Me.btnSpeichern.Text = "Speichern"
         '
@@ -240,7 +240,7 @@ Partial Class frmOCRKonfig
         Me.btnSchließen.Id = "2f7d9b1c-3e4a-4f96-a134-8b0c2d4f6a43"
         Me.btnSchließen.Location = New System.Drawing.Point(657, 500)
         Me.btnSchließen.Name = "btnSchließen"
-        Me.btnSchließen.Size = New System.Drawing.Size(93, 23)
+        Me.btnSchließen.Size = New System.Drawing.Size(93, 27)
         Me.btnSchließen.TabIndex = 12
         Me.btnSchließen.Text = "Schließen"
         '

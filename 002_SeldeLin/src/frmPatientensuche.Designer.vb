@@ -87,7 +87,7 @@ Partial Class frmPatientensuche
         Me.btnOK.Id = "3f0c1d2e-6a51-4c8e-9a40-2b7c5e1f0a11"
         Me.btnOK.Location = New System.Drawing.Point(492, 440)
         Me.btnOK.Name = "btnOK"
-        Me.btnOK.Size = New System.Drawing.Size(93, 23)
+        Me.btnOK.Size = New System.Drawing.Size(93, 27)
         Me.btnOK.TabIndex = 3
         Me.btnOK.Text = "OK"
         '
@@ -98,7 +98,7 @@ Partial Class frmPatientensuche
         Me.btnAbbrechen.Id = "8d2e4b7a-1f3c-4e59-b6a2-0c9d8e7f6a22"
         Me.btnAbbrechen.Location = New System.Drawing.Point(591, 440)
         Me.btnAbbrechen.Name = "btnAbbrechen"
-        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 23)
+        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 27)
         Me.btnAbbrechen.TabIndex = 4
         Me.btnAbbrechen.Text = "Abbrechen"
         '

@@ -81,7 +81,7 @@ Partial Class frmSQLComputerFreischalten
         Me.btnFreischalten.Id = "4e6a8c0d-2f1b-4a37-9d53-5c7e9a1b3d87"
         Me.btnFreischalten.Location = New System.Drawing.Point(358, 165)
         Me.btnFreischalten.Name = "btnFreischalten"
-        Me.btnFreischalten.Size = New System.Drawing.Size(93, 23)
+        Me.btnFreischalten.Size = New System.Drawing.Size(93, 27)
         Me.btnFreischalten.TabIndex = 4
         Me.btnFreischalten.Text = "Freischalten"
         '
@@ -91,7 +91,7 @@ Partial Class frmSQLComputerFreischalten
         Me.btnAbbrechen.Id = "b8d0f2a4-6c3e-4b59-8e74-7d9f1b3c5e98"
         Me.btnAbbrechen.Location = New System.Drawing.Point(457, 165)
         Me.btnAbbrechen.Name = "btnAbbrechen"
-        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 23)
+        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 27)
         Me.btnAbbrechen.TabIndex = 5
         Me.btnAbbrechen.Text = "Abbrechen"
         '

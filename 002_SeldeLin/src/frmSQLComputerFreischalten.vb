@@ -13,14 +13,17 @@ Public Class frmSQLComputerFreischalten
             Exit Sub
         End If
         Try
-            Dim Anmeldung As New MySqlConnectionStringBuilder With {.Server = "localhost", .UserID = "root", .Password = txtPasswort.Text}
+            ' Benutzer und Computer gehen nicht als Parameter in CREATE USER und GRANT; die
+            ' Befehle werden deshalb auf dem Server mit QUOTE zusammengesetzt.
+            Dim Anmeldung As New MySqlConnectionStringBuilder With {.Server = "localhost", .UserID = "root", .Password = txtPasswort.Text, .AllowUserVariables = True}
             Using Verbindung As New MySqlConnection(Anmeldung.ConnectionString)
                 Verbindung.Open()
-                Dim Befehl As New MySqlCommand("CREATE USER IF NOT EXISTS 'seldelin'@?Computer IDENTIFIED BY ?Passwort", Verbindung)
+                Dim Befehl As New MySqlCommand("SET @Befehl = CONCAT('CREATE USER IF NOT EXISTS ''seldelin''@', QUOTE(?Computer), ' IDENTIFIED BY ', QUOTE(?Passwort)); " &
+                                               "PREPARE Freischalten FROM @Befehl; EXECUTE Freischalten; " &
+                                               "SET @Befehl = CONCAT('GRANT ALL PRIVILEGES ON `seldelin\\_%`.* TO ''seldelin''@', QUOTE(?Computer)); " &
+                                               "PREPARE Freischalten FROM @Befehl; EXECUTE Freischalten; DEALLOCATE PREPARE Freischalten", Verbindung)
                 Befehl.Parameters.AddWithValue("?Computer", Trim(txtComputer.Text))
                 Befehl.Parameters.AddWithValue("?Passwort", "<PASSWORD>")
-                Befehl.ExecuteNonQuery()
-                Befehl.CommandText = "GRANT ALL PRIVILEGES ON `seldelin\_%`.* TO 'seldelin'@?Computer"
                 Befehl.ExecuteNonQuery()
             End Using
         Catch ex As MySqlException

@@ -52,7 +52,7 @@ Partial Class frmScannenImport
         Me.btnFavorit1.Id = "0d2b4f6a-8c1e-4a39-b5d7-2e4a6c8e0f1c"
         Me.btnFavorit1.Location = New System.Drawing.Point(16, 94)
         Me.btnFavorit1.Name = "btnFavorit1"
-        Me.btnFavorit1.Size = New System.Drawing.Size(170, 23)
+        Me.btnFavorit1.Size = New System.Drawing.Size(170, 27)
         Me.btnFavorit1.TabIndex = 0
         Me.btnFavorit1.Text = "Favorit 1"
         '
@@ -61,7 +61,7 @@ Partial Class frmScannenImport
         Me.btnFavorit2.Id = "5f7a9c1e-3b2d-4c40-86e8-3f5b7d9f1a2d"
         Me.btnFavorit2.Location = New System.Drawing.Point(197, 94)
         Me.btnFavorit2.Name = "btnFavorit2"
-        Me.btnFavorit2.Size = New System.Drawing.Size(170, 23)
+        Me.btnFavorit2.Size = New System.Drawing.Size(170, 27)
         Me.btnFavorit2.TabIndex = 1
         Me.btnFavorit2.Text = "Favorit 2"
         '
@@ -70,7 +70,7 @@ Partial Class frmScannenImport
         Me.btnFavorit3.Id = "a1c3e5f7-9d0b-4d51-97f9-4a6c8e0a2b3e"
         Me.btnFavorit3.Location = New System.Drawing.Point(378, 94)
         Me.btnFavorit3.Name = "btnFavorit3"
-        Me.btnFavorit3.Size = New System.Drawing.Size(173, 23)
+        Me.btnFavorit3.Size = New System.Drawing.Size(173, 27)
         Me.btnFavorit3.TabIndex = 2
         Me.btnFavorit3.Text = "Favorit 3"
         '
@@ -87,7 +87,7 @@ Partial Class frmScannenImport
         Me.btnVerzeichnis.Id = "e5a7c9e1-1f2b-4e62-a80a-5b7d9f1b3c4f"
         Me.btnVerzeichnis.Location = New System.Drawing.Point(458, 127)
         Me.btnVerzeichnis.Name = "btnVerzeichnis"
-        Me.btnVerzeichnis.Size = New System.Drawing.Size(93, 23)
+        Me.btnVerzeichnis.Size = New System.Drawing.Size(93, 27)
         Me.btnVerzeichnis.TabIndex = 4
         Me.btnVerzeichnis.Text = "Verzeichnis"
         '
@@ -113,7 +113,7 @@ Partial Class frmScannenImport
         Me.btnImportieren.Id = "2b4d6f8a-0c1e-4f73-b91b-6c8e0a2c4d5a"
         Me.btnImportieren.Location = New System.Drawing.Point(359, 382)
         Me.btnImportieren.Name = "btnImportieren"
-        Me.btnImportieren.Size = New System.Drawing.Size(93, 23)
+        Me.btnImportieren.Size = New System.Drawing.Size(93, 27)
         Me.btnImportieren.TabIndex = 7
         Me.btnImportieren.Text = "Importieren"
         '
@@ -123,7 +123,7 @@ Partial Class frmScannenImport
         Me.btnAbbrechen.Id = "6d8f0a2c-4e3f-4084-8a2c-7d9f1b3d5e6b"
         Me.btnAbbrechen.Location = New System.Drawing.Point(458, 382)
         Me.btnAbbrechen.Name = "btnAbbrechen"
-        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 23)
+        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 27)
         Me.btnAbbrechen.TabIndex = 8
         Me.btnAbbrechen.Text = "Abbrechen"
         '

@@ -28,6 +28,7 @@ Public Class frmScannenImport
     ''' <summary>Ein Favorit ohne Verzeichnis bleibt ausgeblendet; ohne Beschriftung zeigt er das Verzeichnis.</summary>
     Private Sub FavoritZeigen(ByVal Schaltfläche As Elegant.Ui.Button, ByVal Bezeichnung As String, ByVal Verzeichnis As String)
         Schaltfläche.Visible = Verzeichnis <> ""
+        If Not Schaltfläche.Visible Then Exit Sub
         Schaltfläche.Tag = Verzeichnis
         Schaltfläche.Text = If(Bezeichnung <> "", Bezeichnung, Path.GetFileName(Verzeichnis.TrimEnd("\"c, "/"c)))
     End Sub

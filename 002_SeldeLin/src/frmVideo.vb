@@ -186,8 +186,12 @@ AufnahmeStarten:
 
     Private Sub frmVideo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Unregisters the same IDs 2 and 3 registered in Load, then writes the backup.
-        UnregisterHotKey(MDIform.Handle, 2)
-        UnregisterHotKey(MDIform.Handle, 3)
+        Try
+            UnregisterHotKey(MDIform.Handle, 2)
+            UnregisterHotKey(MDIform.Handle, 3)
+        Catch ex As EntryPointNotFoundException
+            ' Without user32 (Mono) no hotkey was registered.
+        End Try
         AutomatischesSpeichern()
     End Sub
 
@@ -235,8 +239,12 @@ AufnahmeStarten:
             ' Asc of an upper-case letter equals its virtual key code (B is 66). IDs 2 and 3 must
             ' match the ones unregistered in FormClosing. These hotkeys go to the MDI form's
             ' handle, while KeyDown covers the case where this form has focus.
-            RegisterHotKey(MDIform.Handle, 2, MOD_CONTROL, Asc("B"))
-            RegisterHotKey(MDIform.Handle, 3, MOD_CONTROL, Asc("V"))
+            ' Without user32 (Mono) there is no global hotkey; KeyDown covers Ctrl+B and Ctrl+V.
+            Try
+                RegisterHotKey(MDIform.Handle, 2, MOD_CONTROL, Asc("B"))
+                RegisterHotKey(MDIform.Handle, 3, MOD_CONTROL, Asc("V"))
+            Catch ex As EntryPointNotFoundException
+            End Try
 
             Dim Bilddirectory As Boolean = False
 

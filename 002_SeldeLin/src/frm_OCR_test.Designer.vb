@@ -65,7 +65,7 @@ Partial Class frm_OCR_test
         Me.btnDatei.Id = "6c2f8e1a-4b7d-4c39-a5e0-1d3b9f7a2c54"
         Me.btnDatei.Location = New System.Drawing.Point(490, 98)
         Me.btnDatei.Name = "btnDatei"
-        Me.btnDatei.Size = New System.Drawing.Size(93, 23)
+        Me.btnDatei.Size = New System.Drawing.Size(93, 27)
         Me.btnDatei.TabIndex = 2
         Me.btnDatei.Text = "Auswählen"
         '
@@ -74,7 +74,7 @@ Partial Class frm_OCR_test
         Me.btnErkennen.Id = "d1e3a5c7-9b2f-4e48-8c61-2a4c6e8b0d65"
         Me.btnErkennen.Location = New System.Drawing.Point(490, 130)
         Me.btnErkennen.Name = "btnErkennen"
-        Me.btnErkennen.Size = New System.Drawing.Size(93, 23)
+        Me.btnErkennen.Size = New System.Drawing.Size(93, 27)
         Me.btnErkennen.TabIndex = 3
         Me.btnErkennen.Text = "Erkennen"
         '
@@ -94,7 +94,7 @@ Partial Class frm_OCR_test
         Me.btnSchließen.Id = "7a9c1e3b-5d2f-4f50-b972-3b5d7f9c1e76"
         Me.btnSchließen.Location = New System.Drawing.Point(490, 352)
         Me.btnSchließen.Name = "btnSchließen"
-        Me.btnSchließen.Size = New System.Drawing.Size(93, 23)
+        Me.btnSchließen.Size = New System.Drawing.Size(93, 27)
         Me.btnSchließen.TabIndex = 5
         Me.btnSchließen.Text = "Schließen"
         '

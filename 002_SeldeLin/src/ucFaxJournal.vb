@@ -13,8 +13,10 @@ Public Class ucFaxJournal
 
     Private FilterWirdGefüllt As Boolean
 
-    Private Sub ucFaxJournal_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If Me.DesignMode = True Then Exit Sub
+    Public Sub New()
+        InitializeComponent()
+        ' Die Filter stehen schon vor dem ersten Anzeigen bereit: frmFax lädt die Liste beim
+        ' Öffnen, während die Gruppe des Journals noch zugeklappt ist.
         FilterFüllen()
     End Sub
 
@@ -69,7 +71,8 @@ Public Class ucFaxJournal
     End Sub
 
     Private Sub optEingang_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles optEingang.CheckedChanged
-        If Me.DesignMode = True Then Exit Sub
+        ' Während InitializeComponent (noch ohne Filter) füllt New die Filter danach selbst.
+        If Me.DesignMode = True Or cboFilter.Items.Count = 0 Then Exit Sub
         FilterFüllen()
         LoadFaxList()
     End Sub

@@ -36,7 +36,8 @@ Public Class ucVideo
     End Sub
 
     Private Sub optDevice_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles optDevice1.CheckedChanged, optDevice2.CheckedChanged, optDevice3.CheckedChanged
-        If Me.DesignMode OrElse Not CType(sender, RadioButton).Checked Then Exit Sub
+        ' Während frmVideo noch entsteht (InitializeComponent), gibt es nichts zu verbinden.
+        If Me.DesignMode OrElse ParentForm Is Nothing OrElse Not CType(sender, RadioButton).Checked Then Exit Sub
         ' Ein anderes Gerät wird nur gleich verbunden, wenn schon eines verbunden ist.
         If Not frmVideo.vcx.Connected Then Exit Sub
         If sender Is optDevice1 Then LoadMyValues(1)

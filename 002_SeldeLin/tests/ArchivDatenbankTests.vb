@@ -148,6 +148,97 @@ Public Class ArchivDatenbankTests
     End Sub
 
     <Fact>
+    Public Sub Archivieren_SchreibtDasDokumentUndArchivModulLiestEsGeprüftZurück()
+        modSQLReg.CurrentPatNr = "4711"
+        SignaturFürImport("D")
+        modSQLReg.dbPostfach(0) = "1 - Admin"
+        Dim Inhalt() As Byte = Enumerable.Range(0, 5000).Select(Function(i) CByte(i Mod 251)).ToArray()
+        Dim Vorher As Integer = CInt(SQL("SELECT FileNrData1 FROM seldelin_q.FileNr"))
+        Aufräumen.Add("DELETE FROM seldelin_q.Data1 WHERE Beschreibung='" & Kennung & "'")
+        Aufräumen.Add("DELETE FROM seldelin_z.eMails WHERE Betreff LIKE '" & Kennung & "%'")
+
+        Assert.True(modSQLReg.SaveToDatabase(False, DateiMit(Inhalt)))
+
+        Dim FileNr As Integer = Vorher + 1
+        Aufräumen.Add("DELETE FROM seldelin_q.Disk1 WHERE SourceTable=1 AND FileNr=" & FileNr)
+        Assert.Equal(FileNr, CInt(SQL("SELECT FileNrData1 FROM seldelin_q.FileNr")))
+        Assert.Equal(4711, CInt(SQL("SELECT PatNr FROM seldelin_q.Data1 WHERE FileNr=@p0 AND Beschreibung=@p1", FileNr, Kennung)))
+        Assert.Equal(CStr(FileNr), SQL("SELECT Anhänge FROM seldelin_z.eMails WHERE BenutzerID='1 - Admin' AND TreeViewNode='pst_Postfach' AND Betreff LIKE @p0", Kennung & "%").ToString())
+
+        Dim Gelesen As New Dokument With {.FileNr = FileNr, .Disk = 1, .DokumentenFlag = "D"c}
+        Gelesen.PatientZumDokument.PatientenNummer = "4711"
+        Dim Stream As Stream = ArchivModul.LoadDocumentFromDatabase(Gelesen)
+        Assert.Equal(Inhalt, DirectCast(Stream, SeldeLin.Common.MemoryBlockStream).ToArray())
+        Assert.True(modSQLReg.SignaturFromDatabase.Check_SHA256Unverschlüsselt)
+        Assert.Equal(Kennung, Gelesen.Stichwort)
+        Assert.False(Gelesen.IsPrivatarchiv)
+    End Sub
+
+    <Fact>
+    Public Sub Archivieren_InsPrivatarchivBleibtBeimLesenPrivat()
+        modSQLReg.CurrentPatNr = "0"
+        SignaturFürImport("S")
+        modSQLReg.Signatur.Archiv = "Verträge"
+        modSQLReg.Signatur.Kategorie = "Miete"
+        Aufräumen.Add("DELETE FROM seldelin_q.Privat WHERE Beschreibung='" & Kennung & "'")
+
+        Assert.True(modSQLReg.SaveToDatabase(True, DateiMit({1, 2, 3})))
+
+        Dim FileNr As Integer = CInt(SQL("SELECT FileNr FROM seldelin_q.Privat WHERE Beschreibung=@p0 AND Archiv='Verträge' AND Kategorie='Miete'", Kennung))
+        Aufräumen.Add("DELETE FROM seldelin_q.Disk1 WHERE SourceTable=10 AND FileNr=" & FileNr)
+        Dim Gelesen As New Dokument With {.FileNr = FileNr, .Disk = 1, .DokumentenFlag = "S"c, .IsPrivatarchiv = True}
+        Dim Stream As Stream = ArchivModul.LoadDocumentFromDatabase(Gelesen)
+        Assert.Equal(New Byte() {1, 2, 3}, DirectCast(Stream, SeldeLin.Common.MemoryBlockStream).ToArray())
+        Assert.True(Gelesen.IsPrivatarchiv)
+        Assert.Equal("Verträge", Gelesen.Archiv)
+    End Sub
+
+    <Fact>
+    Public Sub Archivieren_OhneLesbareDateiSchreibtNichtsUndMeldetFalse()
+        modSQLReg.CurrentPatNr = "4711"
+        SignaturFürImport("D")
+        Dim Vorher As Object = SQL("SELECT FileNrData1 FROM seldelin_q.FileNr")
+        Assert.False(modSQLReg.SaveToDatabase(False, Path.Combine(Path.GetTempPath(), Kennung & "-fehlt.tif")))
+        Assert.Equal(Vorher, SQL("SELECT FileNrData1 FROM seldelin_q.FileNr"))
+        Assert.Equal(0L, CLng(SQL("SELECT COUNT(*) FROM seldelin_q.Data1 WHERE Beschreibung=@p0", Kennung)))
+    End Sub
+
+    <Fact>
+    Public Sub EMailArchiv_NummerSignaturUndKomprimierungGehenDurchDenLeserDesArchivs()
+        ' Wie Button66_Click (E-Mail archivieren): Nummer holen, packen, verschlüsseln, signieren.
+        modSQLReg.Signatur = New defSignaturAsClass With {.Flag = "E", .Mandant = Mandant, .KontaktNr = "4711", .Stichwort = Kennung,
+            .Datum = "12.03.2021", .Zeit = "14:05:33", .Rechte = "Standard"}
+        Dim FileNr As String = Nothing, Disk As Integer
+        Dim ZweiteNr As String = Nothing
+        Using Verbindung As MySqlConnection = Datenbank.OeffneSeldeLinDatenbankVerbindung()
+            modSQLReg.GetDBLinkID(False, New MySqlCommand, FileNr, 1, Nothing, Disk, Verbindung)
+            modSQLReg.GetDBLinkID(False, New MySqlCommand, ZweiteNr, 1, Nothing, Disk, Verbindung)
+        End Using
+        Assert.Equal(CInt(FileNr) + 1, CInt(ZweiteNr))
+        Assert.Equal(1, Disk)
+
+        Dim Mail() As Byte = Text.Encoding.UTF8.GetBytes("From: a@b.de" & vbCrLf & "Subject: Befund" & vbCrLf & vbCrLf & New String("x"c, 3000))
+        modSQLReg.Signatur.FileNr = CInt(FileNr)
+        modSQLReg.Signatur.SHA512Unverschlüsselt = BitConverter.ToString(modSQLReg.yCrypt_new.ComputeHash(Mail)).Replace("-", "")
+        Dim Blob() As Byte = Verschluesselung.CryptArrayToByte(Daten.CompressByteToByte(Mail))
+        SQL("INSERT INTO seldelin_q.Disk1 (FileNr, SourceTable, BinFile, File_Size, CopyBinFile, CopyFile_Size, SigData) VALUES (@p0, 1, @p1, @p2, NULL, 0, @p3)",
+            CInt(FileNr), Blob, Blob.Length, modSQLReg.SignaturWrite())
+        Aufräumen.Add("DELETE FROM seldelin_q.Disk1 WHERE SourceTable=1 AND FileNr=" & FileNr)
+
+        Dim Gelesen As New Dokument With {.FileNr = CInt(FileNr), .Disk = 1, .DokumentenFlag = "E"c}
+        Gelesen.PatientZumDokument.PatientenNummer = "4711"
+        Dim Stream As Stream = ArchivModul.LoadDocumentFromDatabase(Gelesen)
+        Assert.Equal(Mail, DirectCast(Stream, SeldeLin.Common.MemoryBlockStream).ToArray())
+        Assert.True(modSQLReg.SignaturFromDatabase.Check_SHA256Unverschlüsselt)
+        Assert.Equal(Kennung, Gelesen.Stichwort)
+    End Sub
+
+    <Fact>
+    Public Sub EMailArchiv_NichtEntpackbareDatenErgebenNothing()
+        Assert.Null(modSQLReg.DecompressByteToByte(Text.Encoding.ASCII.GetBytes("kein gzip")))
+    End Sub
+
+    <Fact>
     Public Sub FaxLöschen_EntferntDieZeileUndMeldetEineGeänderte()
         Dim Fax As Object = SQL("INSERT INTO seldelin_z.Fax (ArchivEingang, Gesehen, AbsenderName) VALUES (1, 0, @p0); SELECT LAST_INSERT_ID()", Kennung)
         Aufräumen.Add("DELETE FROM seldelin_z.Fax WHERE AbsenderName='" & Kennung & "'")

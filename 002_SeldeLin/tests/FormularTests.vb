@@ -116,8 +116,10 @@ Public Class FormularTests
     Public Sub InstallAssistent_MerktDieEinrichtungNurMitErreichbaremServer()
         Dim Server As String = SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "SQL-Server")
         Dim Eingerichtet As String = SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "InstallAssistent")
+        Dim Splitter As String = SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "eMail_Pos_Splitter1")
         Try
             SeldeLin.Common.Registrierung.aRegWrite("Konfiguration", "InstallAssistent", "")
+            SeldeLin.Common.Registrierung.aRegWrite("Konfiguration", "eMail_Pos_Splitter1", "")
             Dim f As frmInstall = Zeige(Of frmInstall)()
             Assert.Equal(Server, f.txtServer.Text)
 
@@ -132,7 +134,10 @@ Public Class FormularTests
             Assert.False(f.Visible)
             Assert.Equal("1", SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "InstallAssistent"))
             Assert.Equal(Server, SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "SQL-Server"))
+            ' EinstellungenLaden liest die Teiler des E-Mail-Fensters als Zahl.
+            Assert.Equal("0", SeldeLin.Common.Registrierung.aRegRead("Konfiguration", "eMail_Pos_Splitter1"))
         Finally
+            If Splitter <> "" Then SeldeLin.Common.Registrierung.aRegWrite("Konfiguration", "eMail_Pos_Splitter1", Splitter)
             SeldeLin.Common.Registrierung.aRegWrite("Konfiguration", "SQL-Server", Server)
             SeldeLin.Common.Registrierung.aRegWrite("Konfiguration", "InstallAssistent", Eingerichtet)
         End Try
@@ -209,6 +214,188 @@ Public Class FormularTests
             Assert.Equal(0, Vorschau.GdViewer1.PageCount)
         Finally
             IO.File.Delete(Datei)
+        End Try
+    End Sub
+
+    ''' <summary>Ein Fax in seldelin_z.Fax, wie Fax-Server und Fax-Versand es anlegen; Name = Kennung.</summary>
+    Private Function NeuesFax(ByVal Eingang As Integer, ByVal Gesehen As Integer, ByVal FaxOK As Integer, ByVal Warteschlange As Integer, ByVal Nummer As String) As Integer
+        Dim Tiff As New IO.MemoryStream()
+        Using Bild As New Bitmap(40, 30)
+            Bild.Save(Tiff, Imaging.ImageFormat.Tiff)
+        End Using
+        Return CInt(SQL("INSERT INTO seldelin_z.Fax (ArchivEingang, Datum, Uhrzeit, AbsenderNummer, AbsenderName, Gesehen, FaxOK, Warteschlange, TIF_File_Size, TIF_File) " &
+                        "VALUES (@p0, CURDATE(), CURTIME(), @p1, @p2, @p3, @p4, @p5, @p6, @p7); SELECT LAST_INSERT_ID()",
+                        Eingang, Nummer, Kennung, Gesehen, FaxOK, Warteschlange, Tiff.Length, Tiff.ToArray()))
+    End Function
+
+    <Fact>
+    Public Sub FaxJournal_ListetDieFaxeDesFiltersUndZeigtDasAngeklickte()
+        Aufräumen.Add("DELETE FROM seldelin_z.Fax WHERE AbsenderName=@p0")
+        Dim Neu As Integer = NeuesFax(1, 0, 0, 0, "0301")
+        NeuesFax(1, 1, 0, 0, "0302")
+        NeuesFax(0, 0, 0, 1, "0303")
+        NeuesFax(0, 0, 0, 0, "0304")
+        NeuesFax(0, 0, 1, 0, "0305")
+        Dim Fax As frmFax = SeldeLin.My.MyProject.Forms.frmFax
+        Dim Journal As ucFaxJournal = Fax.ucFaxJournal
+        Dim Geändert As Integer = 0
+        AddHandler Journal.DataChange, Sub(s) Geändert += 1
+        Fax.Show()
+        Application.DoEvents()
+        Try
+            Dim Nummern = Function() Journal.Grid1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells("Name").Value.ToString() = Kennung).Select(Function(r) r.Cells("Nummer").Value.ToString()).ToArray()
+            Journal.LoadFaxList()
+            Assert.Equal({"0301"}, Nummern())
+            Journal.cboFilter.SelectedIndex = 1
+            Assert.Equal({"0302"}, Nummern())
+            Journal.optAusgang.Checked = True
+            Assert.Equal({"Warteschlange", "Nicht gesendet", "Gesendet"}, Journal.cboFilter.Items.Cast(Of String).ToArray())
+            Assert.Equal({"0303"}, Nummern())
+            Journal.cboFilter.SelectedIndex = 1
+            Assert.Equal({"0304"}, Nummern())
+            Journal.cboFilter.SelectedIndex = 2
+            Assert.Equal({"0305"}, Nummern())
+            Assert.True(Geändert >= 5)
+
+            ' Ein Klick auf ein neues Fax zeigt es im Fax-Modul an; es gilt danach als gesehen.
+            Journal.optEingang.Checked = True
+            Dim Zeile As Integer = Journal.Grid1.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = Neu).Index
+            Dim Klick = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Klick.Invoke(Journal.Grid1, {New DataGridViewCellEventArgs(1, Zeile)})
+            Assert.Equal(Zeile, CInt(Fax.navBarFax.Tag))
+            Assert.Equal(ucViewerNeu.Source.Stream, Fax.UcViewerNeu1.DataType)
+            Assert.Equal(1, CInt(SQL("SELECT Gesehen FROM seldelin_z.Fax WHERE `Index`=@p0", Neu)))
+        Finally
+            Fax.Close()
+        End Try
+    End Sub
+
+    Private Function Bilddatei(ByVal Ordner As String, ByVal Name As String, ByVal Text As String) As String
+        Dim Pfad As String = IO.Path.Combine(Ordner, Name)
+        Using Bild As New Bitmap(1240, 1754), g As Graphics = Graphics.FromImage(Bild), Schrift As New Font(FontFamily.GenericSansSerif, 48, FontStyle.Bold)
+            g.Clear(Color.White)
+            g.DrawString(Text, Schrift, Brushes.Black, 120, 150)
+            Bild.Save(Pfad, Imaging.ImageFormat.Png)
+        End Using
+        Return Pfad
+    End Function
+
+    <Fact>
+    Public Sub ScannenImport_LädtDieGewählteOderAlleDateienDesFavoritenInsScanModul()
+        Dim Ordner As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Kennung)).FullName
+        Dim E As clsSeldeLinEinstellungen.seldelinEinstellungen = modSQLReg.Einstellungen
+        Dim Scannen As frmScannen = SeldeLin.My.MyProject.Forms.frmScannen
+        Try
+            Bilddatei(Ordner, "a.png", "Seite A")
+            Bilddatei(Ordner, "b.png", "Seite B")
+            IO.File.WriteAllText(IO.Path.Combine(Ordner, "liesmich.txt"), "kein Dokument")
+            E.Scanner_ImportFavorit1_Verzeichnis = Ordner
+            E.Scanner_ImportFavorit1_Bezeichnung = "Eingang"
+            E.OCR_Dokumentenerkennung_Deaktivieren = True
+            E.Scanner_Beim_Datei_Import_Alle_Dateien_Importieren = False
+
+            Dim f As frmScannenImport = Zeige(Of frmScannenImport)()
+            Assert.Equal("Eingang", f.btnFavorit1.Text)
+            Assert.False(f.btnFavorit2.Visible)
+            Assert.Equal({"a.png", "b.png"}, f.lstDateien.Items.Cast(Of String).ToArray())
+            f.lstDateien.SelectedIndex = 1
+            f.btnImportieren.PerformClick()
+            Assert.Equal(ucViewerNeu.Source.Stream, Scannen.UcViewerNeu1.DataType)
+            Assert.Equal(1, Scannen.UcViewerNeu1.GdViewer1.PageCount)
+
+            ' Mit "alle Dateien" kommen beide Dateien als weitere Seiten dazu.
+            E.Scanner_Beim_Datei_Import_Alle_Dateien_Importieren = True
+            f = Zeige(Of frmScannenImport)()
+            f.btnImportieren.PerformClick()
+            Assert.Equal(3, Scannen.UcViewerNeu1.GdViewer1.PageCount)
+        Finally
+            E.Scanner_ImportFavorit1_Verzeichnis = ""
+            E.Scanner_ImportFavorit1_Bezeichnung = ""
+            E.OCR_Dokumentenerkennung_Deaktivieren = False
+            E.Scanner_Beim_Datei_Import_Alle_Dateien_Importieren = False
+            Scannen.UcViewerNeu1.CloseDocument()
+            Scannen.PdfScanStream.SetLength(0)
+            IO.Directory.Delete(Ordner, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OCRTest_WertetDieErsteSeiteMitDenRegelnAus()
+        Aufräumen.Add("DELETE FROM seldelin_z.ScannerOCR WHERE Titel=@p0")
+        SQL("INSERT INTO seldelin_z.ScannerOCR (Titel, Erkennung1, PatStart, GebDat, Datum, Beschriftung, Notiz, `Postfächer`) VALUES (@p0, 'Laborpraxis Sonnenberg', '', '', '', 'Laborbefund', 'Blutbild', '1 - Admin~2 - Praxis')", Kennung)
+        modSQLReg.LoadOCRKonfig()
+        Dim Ordner As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Kennung)).FullName
+        Try
+            Dim f As frm_OCR_test = Zeige(Of frm_OCR_test)()
+            f.txtDatei.Text = Bilddatei(Ordner, "brief.png", "Laborpraxis Sonnenberg")
+            f.btnErkennen.PerformClick()
+            Assert.Contains("Regel gefunden: Ja", f.txtErgebnis.Text)
+            Assert.Contains("Beschriftung: Laborbefund", f.txtErgebnis.Text)
+            Assert.Contains("Postfächer: 1 - Admin, 2 - Praxis", f.txtErgebnis.Text)
+
+            f.txtDatei.Text = Bilddatei(Ordner, "anderer.png", "Rechnung Autohaus")
+            f.btnErkennen.PerformClick()
+            Assert.Contains("Regel gefunden: Nein", f.txtErgebnis.Text)
+            Assert.Equal(0, modSQLReg.OCRImageID)
+        Finally
+            IO.Directory.Delete(Ordner, True)
+            modSQLReg.LoadOCRKonfig()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VideoEinstellungen_VerbindenDasGespeicherteGerätMitDerAufnahme()
+        Dim Schlüssel As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\SeldeLin\Video Settings1")
+        Dim Gerät2 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\SeldeLin\Video Settings2")
+        Dim Vorher = {Schlüssel, Gerät2}.SelectMany(Function(k) {"Treiber", "Videoqualität"}.Select(Function(n) (k, n, k.GetValue(n)))).ToList()
+        Dim Video As frmVideo = SeldeLin.My.MyProject.Forms.frmVideo
+        Try
+            Schlüssel.SetValue("Treiber", Video.vcx.GetVideoDeviceName(0))
+            Schlüssel.SetValue("Videoqualität", Video.vcx.GetProfileName(2))
+            Gerät2.DeleteValue("Treiber", False)
+            ' Ein MDI-Kind erscheint nur im angezeigten Hauptfenster; Load von frmVideo (Geräte
+            ' auflisten, verbinden) wird deshalb hier selbst ausgelöst.
+            GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Video, {EventArgs.Empty})
+            Assert.True(Video.vcx.Connected)
+            Assert.True(Video.vcx.Preview)
+            Assert.Equal(Video.vcx.GetProfileName(2), Video.ucVideo.cboVideoqualität.Text)
+
+            ' Gerät 2 ist nicht eingerichtet: die Aufnahme wird getrennt.
+            Video.ucVideo.optDevice2.Checked = True
+            Assert.False(Video.vcx.Connected)
+            Assert.Equal("", Video.ucVideo.cboTreiber.Text)
+            Video.ucVideo.optDevice1.Checked = True
+            Video.ucVideo.LoadMyValues(1)
+            Assert.True(Video.vcx.Connected)
+        Finally
+            Video.DisconnectFromDevice()
+            Video.Close()
+            For Each Wert In Vorher
+                If Wert.Item3 Is Nothing Then Wert.k.DeleteValue(Wert.n, False) Else Wert.k.SetValue(Wert.n, Wert.Item3)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Seitenleiste_ZeigtDasArchivDesAktuellenPatienten()
+        Dim AlterPatient As Patient = modSQLReg.Patient1
+        Dim AlteNummer As String = modSQLReg.CurrentPatNr
+        Dim AlterMandant As String = modSQLReg.dbMandant
+        Aufräumen.Add("DELETE FROM seldelin_q.Data7 WHERE Beschreibung=@p0")
+        SQL("INSERT INTO seldelin_q.Data7 (FileNr, PatNr, Datum, Beschreibung, Notiz, Rechte, Mandant, Uhrzeit, Flag, Disk) VALUES (990001, 4567, CURDATE(), @p0, '', 'Standard', 'q', CURTIME(), 'D', 1)", Kennung)
+        Try
+            modSQLReg.dbMandant = "q"
+            modSQLReg.Patient1 = New Patient With {.PatientenNummer = "4567", .Nachname = "Seitenleiste", .Vorname = "Sabine", .Mandant = "q"}
+            modSQLReg.CurrentPatNr = "4567"
+            Dim f As frmSideBar = Zeige(Of frmSideBar)()
+            Assert.Equal("4567", f.ucPatientenkontakt.txtKdNr.Text)
+            Dim Zeile As ListViewItem = f.ucArchiv.lv.Items.Cast(Of ListViewItem).Single()
+            Assert.Equal("990001", Zeile.SubItems(1).Text)
+            Assert.Equal(Kennung, Zeile.SubItems(3).Text)
+        Finally
+            modSQLReg.Patient1 = AlterPatient
+            modSQLReg.CurrentPatNr = AlteNummer
+            modSQLReg.dbMandant = AlterMandant
         End Try
     End Sub
 
