@@ -73,7 +73,7 @@ Partial Class frmInstall
         Me.btnTesten.Id = "1c3e5a7b-9d0f-4e26-a815-9f1b3d5e7a09"
         Me.btnTesten.Location = New System.Drawing.Point(458, 144)
         Me.btnTesten.Name = "btnTesten"
-        Me.btnTesten.Size = New System.Drawing.Size(93, 23)
+        Me.btnTesten.Size = New System.Drawing.Size(93, 27)
         Me.btnTesten.TabIndex = 3
         Me.btnTesten.Text = "Prüfen"
         '
@@ -89,7 +89,7 @@ Partial Class frmInstall
         Me.btnFertig.Id = "e2f4a6c8-0b1d-4f37-b926-0a2c4e6f8b1a"
         Me.btnFertig.Location = New System.Drawing.Point(359, 228)
         Me.btnFertig.Name = "btnFertig"
-        Me.btnFertig.Size = New System.Drawing.Size(93, 23)
+        Me.btnFertig.Size = New System.Drawing.Size(93, 27)
         Me.btnFertig.TabIndex = 5
         Me.btnFertig.Text = "Fertigstellen"
         '
@@ -99,7 +99,7 @@ Partial Class frmInstall
         Me.btnAbbrechen.Id = "3a5c7e9f-1b2d-4048-8a37-1b3d5f7a9c2b"
         Me.btnAbbrechen.Location = New System.Drawing.Point(458, 228)
         Me.btnAbbrechen.Name = "btnAbbrechen"
-        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 23)
+        Me.btnAbbrechen.Size = New System.Drawing.Size(93, 27)
         Me.btnAbbrechen.TabIndex = 6
         Me.btnAbbrechen.Text = "Abbrechen"
         '

@@ -2,9 +2,9 @@ Imports SeldeLin.Common
 
 ''' <summary>
 ''' Der Installations-Assistent beim ersten Start (oder mit /install): er fragt nach dem SQL-Server
-''' der Praxis, prüft die Verbindung und trägt den Server (SQL-Server) und die erledigte
-''' Einrichtung (InstallAssistent = 1) in die Registrierung ein. Ohne Fertigstellen beendet das
-''' Hauptfenster SeldeLin wieder.
+''' der Praxis, prüft die Verbindung und trägt den Server (SQL-Server), die Einstellungen, die
+''' EinstellungenLaden als Zahl liest, und die erledigte Einrichtung (InstallAssistent = 1) in die
+''' Registrierung ein. Ohne Fertigstellen beendet das Hauptfenster SeldeLin wieder.
 ''' </summary>
 Public Class frmInstall
 
@@ -35,6 +35,9 @@ Public Class frmInstall
     Private Sub btnFertig_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFertig.Click
         If Not VerbindungPrüfen() Then Exit Sub
         Registrierung.aRegWrite("Konfiguration", "SQL-Server", Trim(txtServer.Text))
+        For Each Zahl As String In {"eMail_Pos_Splitter1", "eMail_Pos_Splitter2"}
+            If Registrierung.aRegRead("Konfiguration", Zahl) = "" Then Registrierung.aRegWrite("Konfiguration", Zahl, 0)
+        Next
         Registrierung.aRegWrite("Konfiguration", "InstallAssistent", "1")
         Me.Close()
     End Sub
