@@ -69,7 +69,7 @@ Partial Public Class MDIform
             Me.Visible = False
             AutoDataSave = False
             Call GUI.UnloadAllForms()
-        ElseIf e.KeyCode = (Keys.S Or Keys.Control Or Keys.Alt) Then
+        ElseIf e.KeyData = (Keys.S Or Keys.Control Or Keys.Alt) Then
             ' von ScreenShot
             DoScreenShot()
         ElseIf e.KeyCode = Keys.Down Then
@@ -179,7 +179,11 @@ Partial Public Class MDIform
         Application.DoEvents()
         ' The hotkey is released while the window handle still exists. Settings are saved last,
         ' after all forms are unloaded.
-        UnregisterHotKey(Me.Handle, 1)
+        Try
+            UnregisterHotKey(Me.Handle, 1)
+        Catch ex As EntryPointNotFoundException
+            ' Without user32 (Mono) no hotkey was registered.
+        End Try
         ' Programmeinstellungen speichern
         Call EinstellungenSpeichern()
     End Sub
@@ -242,12 +246,16 @@ Partial Public Class MDIform
 
         Dim p As Integer
         ' Drives 0 to 10 are tried in order, and the first non-empty serial wins. If none answers,
-        ' FestplattenSN stays empty.
-        For p = 0 To 10
-            FestplattenSN = GetHDDSerial(p)
+        ' FestplattenSN stays empty. Without WMI (Mono) the search throws NotImplementedException,
+        ' and no serial is known either.
+        Try
+            For p = 0 To 10
+                FestplattenSN = GetHDDSerial(p)
 
-            If FestplattenSN <> "" Then Exit For
-        Next
+                If FestplattenSN <> "" Then Exit For
+            Next
+        Catch ex As NotImplementedException
+        End Try
 
         ' A stored 0, or any value that stringToInt turns into 0, falls back to the default grid
         ' size on the next line.
@@ -324,7 +332,12 @@ Partial Public Class MDIform
         End If
 
         ' Hotkeys laden
-        RegisterHotKey(Me.Handle, 1, 3, 83)
+        ' Without user32 (Mono) there is no global hotkey; Ctrl+Alt+S still works in the window
+        ' (MDIform_Keyup).
+        Try
+            RegisterHotKey(Me.Handle, 1, 3, 83)
+        Catch ex As EntryPointNotFoundException
+        End Try
         ' The splash screen steps are made visible in order as startup advances.
         frmStartScreen.pic3.Visible = True
         frmStartScreen.lbl3.Visible = True

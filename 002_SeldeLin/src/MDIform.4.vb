@@ -52,6 +52,9 @@ Partial Public Class MDIform
             My.Forms.frmLogin.ShowDialog()
             My.Forms.frmLogin.Close()
         End If
+        ' DoLogin hides the login dialog and may then show a message box; after such nested
+        ' dialogs Mono leaves the main window disabled.
+        Enabled = True
         Ribbon.CurrentTabPage = Ribbon.TabPages(10)
         GUI.LoadForm(modSQLReg.LoadFormNames.Start)
         If modSQLReg.SilentStart Then

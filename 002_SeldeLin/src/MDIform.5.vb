@@ -99,6 +99,7 @@ Partial Public Class MDIform
                 ' The fade only runs while the main window is hidden and the sidebar is not yet
                 ' shown. The timer stops after one fade.
                 If Me.Visible = False And Einstellungen.SideBarWirdAngezeigt = False Then
+                    frmSideBar.Show()
                     For i As Integer = 0 To 25
                         frmSideBar.Opacity = frmSideBar.Opacity + 0.04
                         Threading.Thread.Sleep(13)

@@ -447,6 +447,8 @@ Partial Public Class MDIform
         frmLogin.txtUsername.DroppedDown = True
         frmLogin.ShowDialog()
         frmLogin.Dispose()
+        ' As after the first login (MDIform_Shown): Mono may leave the main window disabled.
+        Enabled = True
         ' Same positional rule: index 10 is whichever tab is tenth after zero.
         Ribbon.CurrentTabPage = Ribbon.TabPages(10)
     End Sub

@@ -88,7 +88,7 @@ Partial Public Class MDIform
     ''' </summary>
     Private Sub BtnEmailBereinigen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEmailBereinigen.Click
         Try
-            Dim Bis As String = InputBox("Alle E-Mails der angezeigten Liste bis einschließlich zu diesem Datum löschen:", "E-Mails bereinigen", Format(Date.Today.AddMonths(-6), "dd.MM.yyyy"))
+            Dim Bis As String = InputBox("E-Mails bis einschließlich zum Datum löschen:", "E-Mails bereinigen", Format(Date.Today.AddMonths(-6), "dd.MM.yyyy"))
             If Not IsDate(Bis) Then Exit Sub
             frmeMail.Grid.ClearSelection()
             For Each Zeile As DataGridViewRow In frmeMail.Grid.Rows

@@ -348,8 +348,13 @@ Public Class clsUserRights
         ''' </summary>
         Private Sub InitializeRights()
             ' Without a user SID no rule can match, so the flags stay as they are and a fresh
-            ' instance reads False everywhere.
-            If pUser.User Is Nothing Then Return
+            ' instance reads False everywhere. Mono gives no user SID (NotImplementedException), and
+            ' no right can be confirmed then either.
+            Try
+                If pUser.User Is Nothing Then Return
+            Catch ex As NotImplementedException
+                Return
+            End Try
             ' An empty path clears every flag instead of reading rules.
             If String.IsNullOrEmpty(Me.Path) Then
                 Me.ResetRights()
