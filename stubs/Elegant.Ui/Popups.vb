@@ -21,9 +21,10 @@ Namespace Elegant.Ui
 
     Public Class PopupMenu
         Inherits Component
-        Implements ISupportInitialize
+        Implements ISupportInitialize, IMessageFilter
 
         Private _dropDown As ToolStripDropDown
+        Private _host As Control
 
         Public Sub New()
         End Sub
@@ -45,6 +46,8 @@ Namespace Elegant.Ui
                 host.Size = Arrange(host)
                 _dropDown = New ToolStripDropDown With {.Padding = Padding.Empty}
                 _dropDown.Items.Add(New ToolStripControlHost(host) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = host.Size})
+                _host = host
+                Application.AddMessageFilter(Me)
             End If
             _dropDown.Show(owner, location)
         End Sub
@@ -73,8 +76,22 @@ Namespace Elegant.Ui
             If _dropDown IsNot Nothing Then _dropDown.Close()
         End Sub
 
+        ''' <summary>Closes the menu when the left mouse button is let go over one of its items, before the
+        ''' item's Click runs: an item whose Click opens a modal dialog would else leave the menu drawn.</summary>
+        Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Const WM_LBUTTONUP As Integer = &H202
+            If m.Msg = WM_LBUTTONUP AndAlso _dropDown.Visible Then
+                Dim target As Control = Control.FromHandle(m.HWnd)
+                If target IsNot Nothing AndAlso target IsNot _host AndAlso _host.Contains(target) Then _dropDown.Close()
+            End If
+            Return False
+        End Function
+
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing AndAlso _dropDown IsNot Nothing Then _dropDown.Dispose()
+            If disposing AndAlso _dropDown IsNot Nothing Then
+                Application.RemoveMessageFilter(Me)
+                _dropDown.Dispose()
+            End If
             MyBase.Dispose(disposing)
         End Sub
 
