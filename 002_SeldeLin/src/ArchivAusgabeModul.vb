@@ -395,7 +395,6 @@ Module ArchivAusgabeModul
             If Document.DokumentenFlag = "F" Then
                 TempExportFolder = Exportfolder + "\DatenExport\" + FileNr.ToString + "_" + Document.Stichwort
                 Filepfad = ZipFileToFolder(Exportfolder, TempExportFolder)
-                frmeMailSend.lstAttachments.Items.Add(Filepfad)
                 frmCDBrennen.ListBox1.Items.Add(FileNr.ToString + "_" + Document.Stichwort)
                 frmCDBrennen.AddFile(Filepfad)
             Else
@@ -431,7 +430,6 @@ Module ArchivAusgabeModul
                     Else
                         TempExportFolder = Exportfolder + "\DatenExport\"
                         Filepfad = DocumentFromViewerToFile(Document, TempExportFolder, FileNr)
-                        frmeMailSend.lstAttachments.Items.Add(Filepfad)
                         frmCDBrennen.ListBox1.Items.Add(FileNr.ToString + "_" + Document.Stichwort)
                         frmCDBrennen.AddFile(Filepfad)
                     End If

@@ -110,9 +110,27 @@ Module Daten
     End Function
 
 
+    ''' <summary>
+    ''' Opens a file or folder with its associated program, like Process.Start. Mono's shell start
+    ''' never reaches xdg-open, so there xdg-open is started itself.
+    ''' </summary>
+    Public Sub DateiÖffnen(ByVal Pfad As String)
+        Try
+            Process.Start(Pfad)
+        Catch ex As Win32Exception When Type.GetType("Mono.Runtime") IsNot Nothing
+            Process.Start("xdg-open", """" & Pfad.Replace("\"c, Path.DirectorySeparatorChar) & """")
+        End Try
+    End Sub
+
     Public Function GetNewTempFile() As String
         Dim MeinString As String
-        MeinString = modSQLReg.Tempverzeichnis & Left(Date.Now, 2) & Right(Left(Date.Now, 5), 2) & Right(Left(Date.Now, 10), 4) & "_" & Left(TimeOfDay, 2) & Right(Left(TimeOfDay, 5), 2) & Right(TimeOfDay, 2) & ".tmp"
+        ' Within one second the name repeats; a number keeps the files of one second apart
+        ' (frmPhoto writes one file per DICOM image, several a second).
+        Dim Nummer As Integer = 0
+        Do
+            MeinString = modSQLReg.Tempverzeichnis & Left(Date.Now, 2) & Right(Left(Date.Now, 5), 2) & Right(Left(Date.Now, 10), 4) & "_" & Left(TimeOfDay, 2) & Right(Left(TimeOfDay, 5), 2) & Right(TimeOfDay, 2) & If(Nummer = 0, "", "_" & Nummer) & ".tmp"
+            Nummer += 1
+        Loop While IO.File.Exists(MeinString)
         Return MeinString
     End Function
 

@@ -191,7 +191,7 @@ Module Datenbank
             SQLAbfrage = SeldeLinDatenbankabfrage("SELECT Firma, Vorname, Name, Strasse, PLZ, Ort, email1 FROM seldelin_" & Regex.Replace(Mandant, "[^A-Za-z0-9_]", "") & ".Adressen")
 
             For Each z As DataRow In SQLAbfrage.Rows
-                PatientenListe.Add(New PatientMitEmail() With {.PatientenNummer = "", .Vorname = z("Vorname"), .Nachname = z("Name"), .Straße = z("Straße"), .Ort = z("Ort"), .Postleitzahl = z("PLZ"), .Email = z("email1"), .Geburtsdatum = "", .Mandant = Mandant})
+                PatientenListe.Add(New PatientMitEmail() With {.PatientenNummer = "", .Vorname = z("Vorname").ToString(), .Nachname = z("Name").ToString(), .Straße = z("Strasse").ToString(), .Ort = z("Ort").ToString(), .Postleitzahl = z("PLZ").ToString(), .Email = z("email1").ToString(), .Geburtsdatum = "", .Mandant = Mandant})
             Next
         Catch ex As Exception
 

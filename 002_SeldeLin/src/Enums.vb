@@ -32,7 +32,8 @@ Public Enum EnumAccessBar
     SideBar_Links_Einblendbar = 1
     SideBar_Rechts_Fest = 2
     Ausblenden = 3
-    FrühereVersionNichtBenutzen = 4
+    ' Die schnelle Zugriffsleiste ist die frühere Form; der Timer fragt sie unter diesem Namen ab.
+    FrühereVersionNichtBenutzen = 0
 End Enum
 
 ''' <summary>

@@ -320,7 +320,8 @@ Partial Public Class MDIform
             aRegWrite("Konfiguration", "GDTVerzeichnis", Einstellungen.Benutzerdefiniertes_GDT_Verzeichnis)
             ' FileSystemWatcher.Path throws for a missing directory, so it is set only after
             ' existence is checked or the folder has been created.
-            GDTWatcher.Path = Einstellungen.Benutzerdefiniertes_GDT_Verzeichnis
+            ' Mono's watcher takes the path as it is (MONO_IOMAP maps only file access).
+            GDTWatcher.Path = Einstellungen.Benutzerdefiniertes_GDT_Verzeichnis.Replace("\"c, Path.DirectorySeparatorChar)
         Else
             If Directory.Exists(Application.StartupPath & "\GDT_" & Environment.UserName) = False Then
                 Directory.CreateDirectory(Application.StartupPath & "\GDT_" & Environment.UserName)
@@ -328,7 +329,7 @@ Partial Public Class MDIform
             Else
                 aRegWrite("Konfiguration", "GDTVerzeichnis", Application.StartupPath & "\GDT_" & Environment.UserName)
             End If
-            GDTWatcher.Path = Application.StartupPath & "\GDT_" & Environment.UserName
+            GDTWatcher.Path = (Application.StartupPath & "\GDT_" & Environment.UserName).Replace("\"c, Path.DirectorySeparatorChar)
         End If
 
         ' Hotkeys laden

@@ -418,7 +418,9 @@ Partial Public Class MDIform
         ' This block is separate so that the watcher is still pointed at the spool folder when
         ' printer setup failed.
         Try
-            ePrinterWatcher.Path = Application.StartupPath & "\Spool\"
+            ' Mono's watcher takes the path as it is (MONO_IOMAP maps only file access), so the
+            ' separators are made those of the system.
+            ePrinterWatcher.Path = (Application.StartupPath & "\Spool\").Replace("\"c, Path.DirectorySeparatorChar)
             ePrinterWatcher.Filter = "NewFile_" & Environment.UserName & ".dat"
             ' A leftover spool file from an earlier session is removed at startup.
             If File.Exists(Application.StartupPath & "\Spool\NewFile_" & Environment.UserName & ".dat") Then

@@ -131,7 +131,7 @@ Start:
                         Next
                         ' Extraction keeps the entry's folder path under Tempverzeichnis, so the
                         ' file is opened by its list text relative to that folder.
-                        Process.Start(Tempverzeichnis & Dateiliste.Items(p).Text)
+                        DateiÖffnen(Tempverzeichnis & Dateiliste.Items(p).Text)
                         Exit For
                     End If
                 Next
@@ -149,7 +149,7 @@ Start:
                                 z.Extract(Tempverzeichnis, ExtractExistingFileAction.OverwriteSilently)
                             End If
                         Next
-                        Process.Start(Tempverzeichnis & Dateiliste.Items(p).Text)
+                        DateiÖffnen(Tempverzeichnis & Dateiliste.Items(p).Text)
                         Exit For
                     End If
                 Next
@@ -187,7 +187,7 @@ Start:
                 End If
             Next
             frmAusgabe.VerzeichnisStruckturEntfernen(MDIform.FolderBrowse.SelectedPath, MDIform.FolderBrowse.SelectedPath)
-            Process.Start(MDIform.FolderBrowse.SelectedPath)
+            DateiÖffnen(MDIform.FolderBrowse.SelectedPath)
         Catch ex As BadPasswordException
             ' The retry reuses the folder chosen above without showing the dialog again. Entries
             ' already written before the failure are extracted again and overwritten.
@@ -209,7 +209,7 @@ Start:
                 End If
             Next
             frmAusgabe.VerzeichnisStruckturEntfernen(MDIform.FolderBrowse.SelectedPath, MDIform.FolderBrowse.SelectedPath)
-            Process.Start(MDIform.FolderBrowse.SelectedPath)
+            DateiÖffnen(MDIform.FolderBrowse.SelectedPath)
         Catch ex As Exception
             logger.Error(ex, "Entpackt alle markierten Dateien aus dem ZIP-File(2)")
         End Try
@@ -230,7 +230,7 @@ Start:
                 Next
             End Using
             frmAusgabe.VerzeichnisStruckturEntfernen(MDIform.FolderBrowse.SelectedPath, MDIform.FolderBrowse.SelectedPath)
-            Process.Start(MDIform.FolderBrowse.SelectedPath)
+            DateiÖffnen(MDIform.FolderBrowse.SelectedPath)
         Catch ex As BadPasswordException
             Using zip As ZipFile = ZipFile.Read(Tempverzeichnis & "zipfile.zip")
                 zip.Password = "ZIP_PASSWORD_PLACEHOLDER"
@@ -240,7 +240,7 @@ Start:
                 Next
             End Using
             frmAusgabe.VerzeichnisStruckturEntfernen(MDIform.FolderBrowse.SelectedPath, MDIform.FolderBrowse.SelectedPath)
-            Process.Start(MDIform.FolderBrowse.SelectedPath)
+            DateiÖffnen(MDIform.FolderBrowse.SelectedPath)
         Catch ex As Exception
             logger.Error(ex, "Entpackt alle Dateien aus dem ZIP-File(3)")
         End Try

@@ -17,6 +17,13 @@ Public Class frmImage
 
     End Sub
 
+    Public Sub New()
+        ' Mono re-creates a form whose MdiParent is first set in Load and fails while it is
+        ' being shown, so the parent is set before; the Load keeps the same parent.
+        Me.MdiParent = MDIform
+        InitializeComponent()
+    End Sub
+
     Private Sub frmImage_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.MdiParent = MDIform
         Me.Dock = DockStyle.Fill

@@ -84,6 +84,7 @@ Public Class frmKonfig
 
         LoadKonfigUserList()
         LadeAuswahllisten()
+        LoadUserList()
     End Sub
 
     Private Sub btnPasswortÄndern_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPasswortÄndern.Click
@@ -104,6 +105,7 @@ Public Class frmKonfig
         frmBenutzerkontoLöschen.Close()
         LoadKonfigUserList()
         LadeAuswahllisten()
+        LoadUserList()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click

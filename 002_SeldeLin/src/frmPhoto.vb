@@ -124,7 +124,7 @@ Public Class frmPhoto
     Public Sub LoadAllFiles(ByVal sSrcPath As String, Optional ByVal bSubFolder As Boolean = True)
         Try
             For Each sDocument As String In IO.Directory.GetFiles(sSrcPath)
-                Dim sDoc As String = sDocument.Substring(sDocument.LastIndexOf("\") + 1)
+                Dim sDoc As String = IO.Path.GetFileName(sDocument)
                 ' Every file whose last three characters are not a listed photo extension, in any
                 ' case, is tried as a DICOM image.
                 If LCase(Strings.Right(sDoc, 3)) <> "jpg" And LCase(Strings.Right(sDoc, 3)) <> "bmp" And LCase(Strings.Right(sDoc, 3)) <> "ico" And LCase(Strings.Right(sDoc, 3)) <> "png" And LCase(Strings.Right(sDoc, 3)) <> "gif" And LCase(Strings.Right(sDoc, 3)) <> "tif" And LCase(Strings.Right(sDoc, 3)) <> "bmp" Then

@@ -1,6 +1,13 @@
 Public Class frmScreenShot
 
 
+    Public Sub New()
+        ' Mono re-creates a form whose MdiParent is first set in Load and fails while it is
+        ' being shown, so the parent is set before; the Load keeps the same parent.
+        Me.MdiParent = MDIform
+        InitializeComponent()
+    End Sub
+
     Private Sub frmScreenShot_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         UcViewerNeu1.WerkzeugAusblenden(ucViewerNeu.WerkzeugGruppe.Archiv)
         MDIform.BtnScannenArchivieren.Ttip.RemoveAll()

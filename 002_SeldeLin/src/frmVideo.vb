@@ -159,7 +159,12 @@ AufnahmeStarten:
                 ' on the clipboard is lost.
                 Clipboard.Clear()
                 'add bitmap to the clipboard
-                Clipboard.SetImage(vcx.GrabFrame())
+                ' Also as "PNG" data: Mono's clipboard gives back no bitmap set in this process.
+                Dim Bild As Image = vcx.GrabFrame(), Png As New MemoryStream()
+                Bild.Save(Png, System.Drawing.Imaging.ImageFormat.Png)
+                Dim Daten As New DataObject(DataFormats.Bitmap, Bild)
+                Daten.SetData("PNG", False, Png)
+                Clipboard.SetDataObject(Daten)
 
                 'nach einem freien Bild suchen
 

@@ -65,6 +65,9 @@ Public Class frmeMail
         oLicenseManager.RegisterKEY("<GDPICTURE_LICENSE_KEY>")
         oLicenseManager.RegisterKEY("<GDPICTURE_ACTIVATION_KEY>")
 
+        ' Mono re-creates a form whose MdiParent is first set in Load and fails while it is
+        ' being shown, so the parent is set before; the Load keeps the same parent.
+        Me.MdiParent = MDIform
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 

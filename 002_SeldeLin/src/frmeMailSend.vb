@@ -95,6 +95,7 @@ Public Class frmeMailSend
         If Trim(cboCC.Text) <> "" Then Nachricht.Cc.Add(cboCC.Text)
         If Trim(cboBCC.Text) <> "" Then Nachricht.Bcc.Add(cboBCC.Text)
         Nachricht.Subject = txtBetreff.Text
+        Nachricht.Priority = Priorität
         Dim Html As String = ""
         txtMessage.Save(Html, StringStreamType.HTMLFormat)
         Nachricht.BodyHtml = Html

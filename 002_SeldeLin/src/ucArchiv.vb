@@ -354,16 +354,13 @@ Public Class ucArchiv
     Private Sub txtSchnellsuche_KeyUp(sender As Object, e As KeyEventArgs) Handles txtSchnellsuche.KeyUp
         Try
             If e.KeyCode = Keys.Enter Then
-                ' Enter only searches once a private archive is chosen, even when the patient
-                ' archive tab is active.
-                If frmArchiv.ucPatientenkontakt.cboPrivatArchiv.Text = "" Then
+                ' On the private archive tab Enter only searches once a private archive is chosen.
+                If frmArchiv.ucPatientenkontakt.Tab.SelectedTabPage.Text <> "Privatarchiv" Then
+                    LoadArchiv(CurrentPatNr, "")
+                ElseIf frmArchiv.ucPatientenkontakt.cboPrivatArchiv.Text = "" Then
                     MsgBox("Bitte wählen Sie ein privates Archiv aus!")
                 Else
-                    If frmArchiv.ucPatientenkontakt.Tab.SelectedTabPage.Text = "Privatarchiv" Then
-                        LoadPrivatArchiv(frmArchiv.ucPatientenkontakt.cboPrivatArchiv.Text, frmArchiv.ucPatientenkontakt.cboPrivatKategorie.Text)
-                    Else
-                        LoadArchiv(CurrentPatNr, "")
-                    End If
+                    LoadPrivatArchiv(frmArchiv.ucPatientenkontakt.cboPrivatArchiv.Text, frmArchiv.ucPatientenkontakt.cboPrivatKategorie.Text)
                 End If
             End If
         Catch

@@ -629,6 +629,8 @@ Partial Public Class ucViewerNeu
     End Sub
 
     Public Sub DarstellungBeenden()
+        ' Zurück zu den Werkzeugen, bevor die Seite geht (Mono wählt sonst die entfernte Seite an).
+        If TcUcViewerNeu.SelectedTab Is TpDarstellung Then TcUcViewerNeu.SelectedTab = TpWerkzeuge
         TcUcViewerNeu.TabPages.Remove(TpDarstellung)
         GdViewerVorschau.CloseDocument()
         If _copyGdpIdVorschau <> 0 Then _gdPictureImaging.ReleaseGdPictureImage(_copyGdpIdVorschau)

@@ -1,8 +1,9 @@
 ' Stand-in for the video capture control AxVIDEOCAPXLib.AxVideoCapX (a device). It lists one
 ' camera. Its pictures are the image files in the folder named by the environment variable
 ' SELDELIN_KAMERA_ORDNER, shown in turn, or else a test picture with the time. It shows them as
-' preview, hands out still images, records them into the capture file (a sequence of JPEG frames,
-' not a real video format) and plays such a file back.
+' preview (also over the whole screen, until a click or a key), hands out still images, records
+' them into the capture file (a sequence of JPEG frames, not a real video format) and plays such a
+' file back.
 Imports System.ComponentModel
 Imports System.Drawing.Imaging
 Imports System.IO
@@ -30,6 +31,7 @@ Namespace AxVIDEOCAPXLib
         Private filmAbstand As Integer
         Private filmPosition As Integer
         Private spielt As Boolean
+        Private vollbild As Form
 
         ''' <summary>Kept for the designer; the stand-in has no ActiveX state.</summary>
         Public Property OcxState As AxHost.State
@@ -37,7 +39,27 @@ Namespace AxVIDEOCAPXLib
         Public Property ProfileIndex As Integer = 1
         Public Property CapFilename As String = ""
         Public Property Preview As Boolean
+
         Public Property PreviewFullScreen As Boolean
+            Get
+                Return vollbild IsNot Nothing
+            End Get
+            Set(ByVal value As Boolean)
+                If value = (vollbild IsNot Nothing) Then Return
+                If value Then
+                    vollbild = New Form With {.FormBorderStyle = FormBorderStyle.None, .BackColor = Color.Black, .ShowInTaskbar = False,
+                        .TopMost = True, .StartPosition = FormStartPosition.Manual, .Bounds = Screen.FromControl(Me).Bounds}
+                    AddHandler vollbild.Paint, Sub(s, e) Zeichnen(e.Graphics, vollbild.ClientSize)
+                    AddHandler vollbild.Click, Sub() PreviewFullScreen = False
+                    AddHandler vollbild.KeyDown, Sub() PreviewFullScreen = False
+                    vollbild.Show()
+                Else
+                    Dim fenster As Form = vollbild
+                    vollbild = Nothing
+                    fenster.Close()
+                End If
+            End Set
+        End Property
 
         Public Sub New()
             takt.Interval = 1000 \ profile(ProfileIndex).BilderProSekunde
@@ -199,6 +221,7 @@ Namespace AxVIDEOCAPXLib
                 BildAufnehmen()
             End If
             Invalidate()
+            If vollbild IsNot Nothing Then vollbild.Invalidate()
         End Sub
 
         ''' <summary>The camera's next picture in the size of the chosen profile.</summary>
@@ -256,16 +279,22 @@ Namespace AxVIDEOCAPXLib
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
+            Zeichnen(e.Graphics, Size)
+        End Sub
+
+        ''' <summary>The film's or the preview's picture, centred in the given area.</summary>
+        Private Sub Zeichnen(ByVal g As Graphics, ByVal flaeche As Size)
             If (film Is Nothing OrElse film.Count = 0) AndAlso Not (verbunden AndAlso (Preview OrElse PreviewFullScreen)) Then Return
             Using aktuell As Image = AngezeigtesBild()
-                Dim massstab As Single = Math.Min(CSng(Width) / aktuell.Width, CSng(Height) / aktuell.Height)
+                Dim massstab As Single = Math.Min(CSng(flaeche.Width) / aktuell.Width, CSng(flaeche.Height) / aktuell.Height)
                 Dim w As Integer = CInt(aktuell.Width * massstab), h As Integer = CInt(aktuell.Height * massstab)
-                e.Graphics.DrawImage(aktuell, (Width - w) \ 2, (Height - h) \ 2, w, h)
+                g.DrawImage(aktuell, (flaeche.Width - w) \ 2, (flaeche.Height - h) \ 2, w, h)
             End Using
         End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing Then
+                PreviewFullScreen = False
                 StopCapture()
                 takt.Dispose()
                 If bild IsNot Nothing Then bild.Dispose()

@@ -102,8 +102,9 @@ Namespace ComponentPro.Net.Mail
             End Get
         End Property
 
-        ''' <summary>From the X-Priority header (1-2 high, 4-5 low), else from the Importance header.</summary>
-        Public ReadOnly Property Priority As MailPriority
+        ''' <summary>From the X-Priority header (1-2 high, 4-5 low), else from the Importance header; set, it
+        ''' writes the X-Priority header.</summary>
+        Public Property Priority As MailPriority
             Get
                 If _mime.Headers.Contains(HeaderId.XPriority) Then
                     Select Case _mime.XPriority
@@ -119,6 +120,16 @@ Namespace ComponentPro.Net.Mail
                 End If
                 Return MailPriority.Normal
             End Get
+            Set(value As MailPriority)
+                Select Case value
+                    Case MailPriority.High
+                        _mime.XPriority = XMessagePriority.High
+                    Case MailPriority.Low
+                        _mime.XPriority = XMessagePriority.Low
+                    Case Else
+                        _mime.XPriority = XMessagePriority.Normal
+                End Select
+            End Set
         End Property
 
         Public Function ToByteArray() As Byte()

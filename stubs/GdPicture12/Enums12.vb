@@ -50,7 +50,8 @@ Public Enum ViewerZoomMode
     ZoomModeFitToViewer = 2
     ZoomModeWidthViewer = 3
     ViewerZoomModeFitToViewerWidth = 3
-    ZoomModeCustom = 5
+    ZoomModeCustom = 4
+    ZoomModeHeightViewer = 5
 End Enum
 
 Public Enum MouseButton

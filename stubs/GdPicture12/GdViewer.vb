@@ -452,6 +452,8 @@ Public Class GdViewer
                     mZoom = Math.Min((area.Width - 2) / reference.Width, (area.Height - 2) / reference.Height)
                 Case ViewerZoomMode.ZoomModeWidthViewer
                     mZoom = (area.Width - 2 - If(mContinuous OrElse reference.Height * (area.Width / reference.Width) > area.Height, SystemInformation.VerticalScrollBarWidth, 0)) / reference.Width
+                Case ViewerZoomMode.ZoomModeHeightViewer
+                    mZoom = (area.Height - 2) / reference.Height
                 Case ViewerZoomMode.ZoomMode100
                     mZoom = 1
             End Select

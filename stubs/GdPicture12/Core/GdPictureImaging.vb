@@ -98,15 +98,25 @@ Partial Public Class GdPictureImaging
             End If
             ' Pictures also travel as "PNG" data (Mono's clipboard keeps no bitmaps).
             Dim png = TryCast(Clipboard.GetData("PNG"), Stream)
-            If png Is Nothing Then
-                mStatus = GdPictureStatus.InvalidParameter
-                Return 0
-            End If
-            Return CreateGdPictureImageFromStream(png)
+            If png IsNot Nothing Then Return CreateGdPictureImageFromStream(png)
         Catch ex As Exception
-            mStatus = GdPictureStatus.GenericError
-            Return 0
         End Try
+        ' Mono reads no picture another program put on the X clipboard; Debian's xclip hands it on as PNG.
+        Try
+            Dim start As New ProcessStartInfo("xclip", "-selection clipboard -t image/png -o") With {
+                .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True}
+            Using p = Process.Start(start), png As New MemoryStream()
+                p.StandardOutput.BaseStream.CopyTo(png)
+                p.WaitForExit()
+                If p.ExitCode = 0 AndAlso png.Length > 0 Then
+                    png.Position = 0
+                    Return CreateGdPictureImageFromStream(png)
+                End If
+            End Using
+        Catch ex As Exception
+        End Try
+        mStatus = GdPictureStatus.InvalidParameter
+        Return 0
     End Function
 
     ''' <summary>The handle CreateGdPictureImageFromHwnd takes for the whole screen.</summary>
@@ -270,7 +280,14 @@ Partial Public Class GdPictureImaging
 
 #Region "Save"
     Public Function SaveAsStream(ImageID As Integer, Stream As Stream, ImageFormat As DocumentFormat, EncoderParameter As Integer) As GdPictureStatus
-        Return Apply(ImageID, Sub(image) Codec.Save(image.Bitmap, Stream, ImageFormat, EncoderParameter))
+        Return Apply(ImageID, Sub(image)
+                                  ' An editable multipage TIFF is saved with all its pages.
+                                  If ImageFormat = DocumentFormat.DocumentFormatTIFF AndAlso image.IsMultiPageTiff Then
+                                      Codec.WriteTiff(image.Pages, Stream, CType(EncoderParameter, TiffCompression))
+                                  Else
+                                      Codec.Save(image.Bitmap, Stream, ImageFormat, EncoderParameter)
+                                  End If
+                              End Sub)
     End Function
 
     Public Function SaveAsByteArray(ImageID As Integer, ByRef Data As Byte(), ByRef DataLength As UInteger, ImageFormat As DocumentFormat, EncoderParameter As Integer) As GdPictureStatus
