@@ -127,6 +127,9 @@ Module DateienModul
 
         Dim datenStream As Stream = File.OpenRead(frmDateien.Dateiliste.Tag & frmDateien.Dateiliste.Items(i).Text)
         datenStream.Position = 0
+        ' ZipFile reads an existing file of that name and adds to it: an older archive under the same
+        ' number (kept from another table's count) is removed first.
+        If File.Exists(ziptemp & ".dat") Then File.Delete(ziptemp & ".dat")
         Using Zipdat As New ZipFile(ziptemp & ".dat")
             If frmDateien.optSaveAll.Checked Then
                 ' With optSaveAll the whole folder in the list's Tag is added and the check marks
