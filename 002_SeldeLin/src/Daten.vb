@@ -122,16 +122,30 @@ Module Daten
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Puts a picture on the clipboard as a bitmap and also as "PNG" data: Mono's clipboard gives back
+    ''' no bitmap set in this process, and programs without a bitmap format read the PNG.
+    ''' </summary>
+    Public Sub BildInZwischenablage(ByVal Bild As Image)
+        Dim Png As New MemoryStream()
+        Bild.Save(Png, System.Drawing.Imaging.ImageFormat.Png)
+        Dim Daten As New DataObject()
+        Daten.SetImage(Bild)
+        Daten.SetData("PNG", False, Png)
+        Clipboard.SetDataObject(Daten, True)
+    End Sub
+
     Public Function GetNewTempFile() As String
-        Dim MeinString As String
+        Dim MeinString As String = modSQLReg.Tempverzeichnis & Left(Date.Now, 2) & Right(Left(Date.Now, 5), 2) & Right(Left(Date.Now, 10), 4) & "_" & Left(TimeOfDay, 2) & Right(Left(TimeOfDay, 5), 2) & Right(TimeOfDay, 2)
         ' Within one second the name repeats; a number keeps the files of one second apart
         ' (frmPhoto writes one file per DICOM image, several a second).
+        Dim Name As String = MeinString & ".tmp"
         Dim Nummer As Integer = 0
-        Do
-            MeinString = modSQLReg.Tempverzeichnis & Left(Date.Now, 2) & Right(Left(Date.Now, 5), 2) & Right(Left(Date.Now, 10), 4) & "_" & Left(TimeOfDay, 2) & Right(Left(TimeOfDay, 5), 2) & Right(TimeOfDay, 2) & If(Nummer = 0, "", "_" & Nummer) & ".tmp"
+        While IO.File.Exists(Name)
             Nummer += 1
-        Loop While IO.File.Exists(MeinString)
-        Return MeinString
+            Name = MeinString & "_" & Nummer & ".tmp"
+        End While
+        Return Name
     End Function
 
 

@@ -14,18 +14,12 @@ Public Class frmCopy
             Application.DoEvents()
             Threading.Thread.Sleep(30)
         Next
-        ' Das Bild bleibt der Zwischenablage überlassen; es liegt dort auch als "PNG", das
-        ' Programme ohne Bitmap-Format (etwa unter Mono) lesen.
+        ' Das Bild bleibt der Zwischenablage überlassen.
         Dim Bild As New Bitmap(Bereich.Width, Bereich.Height)
         Using g As Graphics = Graphics.FromImage(Bild)
             g.CopyFromScreen(Bereich.Location, Point.Empty, Bereich.Size)
         End Using
-        Dim Png As New IO.MemoryStream()
-        Bild.Save(Png, Imaging.ImageFormat.Png)
-        Dim Daten As New DataObject()
-        Daten.SetImage(Bild)
-        Daten.SetData("PNG", False, Png)
-        Clipboard.SetDataObject(Daten, True)
+        BildInZwischenablage(Bild)
         Me.Close()
     End Sub
 

@@ -159,12 +159,7 @@ AufnahmeStarten:
                 ' on the clipboard is lost.
                 Clipboard.Clear()
                 'add bitmap to the clipboard
-                ' Also as "PNG" data: Mono's clipboard gives back no bitmap set in this process.
-                Dim Bild As Image = vcx.GrabFrame(), Png As New MemoryStream()
-                Bild.Save(Png, System.Drawing.Imaging.ImageFormat.Png)
-                Dim Daten As New DataObject(DataFormats.Bitmap, Bild)
-                Daten.SetData("PNG", False, Png)
-                Clipboard.SetDataObject(Daten)
+                BildInZwischenablage(vcx.GrabFrame())
 
                 'nach einem freien Bild suchen
 
